@@ -1,0 +1,49 @@
+Partial Class fAnalyzer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblsecInfo As System.Windows.Forms.Label
+    Friend WithEvents lbl_title As System.Windows.Forms.Label
+    Friend WithEvents work_tsa As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TSASettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyWithVDRFormatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pBarPIDFilter As pBar.Components.NeroBar
+    Friend WithEvents pBarSync As pBar.Components.NeroBar
+    Friend WithEvents JustStreamThisServiceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StreamAlldefaultToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Weather_StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStrip_WeatherPlus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStrip_Weather As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblLockTimeDT As System.Windows.Forms.Label
+    Friend WithEvents SendToTSGrabberPIDRecorderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnDT_SetPLS As System.Windows.Forms.Button
+    Friend WithEvents nDT_PLSCode As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cDT_PLSMode As System.Windows.Forms.ComboBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Public WithEvents img_tsanalyzer As System.Windows.Forms.ImageList
+    Friend WithEvents lblSignalInfo As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TableLayoutBER As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents pBarPreBER As pBar.Components.NeroBar
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PIDsManagementToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PIDsManagamentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToClipboardToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabVideoPlayer As System.Windows.Forms.TabPage
+    Friend WithEvents lblVideoInfo As System.Windows.Forms.Label
+    Friend WithEvents pnlVideo As System.Windows.Forms.Panel
+    Friend WithEvents popup_VideoPlayer As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents FullScreenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StopVideoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlayVideoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PauseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReloadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DirectMemoryStreamToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StartStreamToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents FloatingWindowToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+End Class

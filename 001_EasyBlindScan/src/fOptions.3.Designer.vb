@@ -1,0 +1,4 @@
+Partial Class fOptions
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,195 @@
+Imports ZedGraph
+
+''' <summary>
+''' Live chart of packets per second for each PID of the tuned stream; a background worker samples
+''' the counters and redraws the bars.
+''' </summary>
+Public Class fPIDs
+    Dim lastKey As Keys
+    Dim MaxPeak As Double = -100
+    ''' <summary>
+    ''' Escape closes the form; any other key is kept in lastKey and passed on.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean 'NO FUNCIONA CON PREVIEW
+        If keyData = Keys.Escape Then
+            Me.Close()
+            Return True
+        End If
+        lastKey = keyData
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+    Private Sub fPIDs_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' The worker checks for cancellation only between samples, so it can take up to about 3
+        ' seconds to stop after closing.
+        work_timer.CancelAsync()
+    End Sub
+    ''' <summary>
+    ''' Kept at form level so the tooltip handler can map a hovered bar back to its PID label.
+    ''' </summary>
+    Dim PIDs(-1) As String
+    Private Sub fPIDs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim NoPIDs(-1) As String
+        ' A single zero bar gives the pane an empty chart before the first sample arrives.
+        Dim NoSpeed(0) As Double
+        SetGraphConfig(graphRF, NoPIDs, NoSpeed, "Test")
+        Call btnRefresh_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the whole pane on every call. Label i of PIDs belongs to value i of Speed, so both
+    ''' arrays must stay the same length.
+    ''' </summary>
+    Sub SetGraphConfig(ByVal ZGF As ZedGraphControl, ByVal PIDs() As String, ByVal Speed() As Double, ByVal title As String)
+        Try
+            ZGF.GraphPane.CurveList.Clear() 'Clear Graph
+            With ZGF.GraphPane
+                .Title.Text = title
+                .Title.FontSpec.Size = 10
+                With .XAxis
+                    .Title.Text = "PID (DEC)"
+                    .Title.FontSpec.Size = 8
+                    .Scale.TextLabels = PIDs
+                    .Type = ZedGraph.AxisType.Text
+                    .MajorTic.IsBetweenLabels = False
+                    .MajorGrid.IsVisible = False
+                    .Scale.IsPreventLabelOverlap = True
+                    .Scale.FontSpec.Angle = 90
+                    .Scale.MajorStepAuto = False
+                    .Scale.MinorStepAuto = True
+                End With
+                With .YAxis
+                    .Title.Text = "Speed (pkt/s)"
+                    .Title.FontSpec.Size = 9
+                    .Scale.FontSpec.Size = 6
+                    .MajorGrid.IsVisible = True
+                End With
+                ' With no X values, bars get ordinal X positions 1, 2, 3 and so on, which is why
+                ' the tooltip reads PIDs at X - 1.
+                Dim _Speed As BarItem = .AddBar("Curve 1", Nothing, Speed, Color.Lime)
+                _Speed.Bar.Border.IsVisible = True
+                _Speed.Bar.Fill = New Fill(Color.Red, Color.Black, 90)
+                .Chart.Fill = New Fill(Color.Black, Color.Gray, 90)
+                .Legend.IsVisible = False
+                .AxisChange()
+            End With
+            ZGF.Refresh()
+        Catch ex As Exception
+            D(Err.Description, DebugType.ShowError, 0)
+        End Try
+    End Sub
+
+    Sub CreateGraphRF(ByVal zgc As ZedGraphControl, ByVal StartFrec As Double, ByVal StopFrec As Double, ByVal Pol As String, ByVal lineColor As Color, ByVal Title As String)
+    End Sub
+    Sub UpdateGraph(ByVal zgc As ZedGraphControl, ByVal y As Double, ByVal x As Double, ByVal Pol As String, ByVal CreateNewCurve As Boolean, Optional ByVal IsLoop As Boolean = False, Optional ByVal ShowRefreshLine As Boolean = False)
+    End Sub
+
+
+    Private Sub work_timer_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles work_timer.DoWork
+        ' The worker writes to the chart directly from its own thread, so the cross-thread check
+        ' is turned off to stop it throwing.
+        Control.CheckForIllegalCrossThreadCalls = False
+        TS.StatsFLAG = True
+        ' The stream is started only when the PID filter is not already running.
+        If SD.SIGNAL.IsPIDFilterWorking = False Then
+            TS.StartStream(True)
+        End If
+        If SD.SIGNAL.IsPIDFilterWorking Then
+            graphRF.GraphPane.Title.Text = "Gathering data. Please wait ..."
+            graphRF.Refresh()
+            Do While Not work_timer.CancellationPending
+                Threading.Thread.Sleep(100)
+
+                ' Resets all counters for this round. The loop below reads index 8192, so
+                ' RO.FULL_TS_PID must be at least 8192.
+                ReDim TS.MyPIDS_Stats(RO.FULL_TS_PID)
+                ' This is the 3 second sampling window; the division by 3 below must match it.
+                Threading.Thread.Sleep(3000)
+                Dim Speed(0) As Double
+                Dim Y As Integer = 0
+                Dim X As Integer = 0
+                Dim SC As Integer = 0
+                Dim PIDs_Stats() As PID_STATS_STRC = TS.MyPIDS_Stats
+                For X = 0 To 8192
+                    If PIDs_Stats(X).pkts >= 1 Then
+                        ReDim Preserve PIDs(Y)
+                        If PIDs_Stats(X).enc >= 1 Then
+                            ' A trailing " *" marks a PID with scrambled packets.
+                            PIDs(Y) = X & " *"
+                            SC += 1
+                        Else
+                            PIDs(Y) = X
+                        End If
+                        ReDim Preserve Speed(Y)
+                        ' For example, 1500 packets in 3 seconds gives 500 pkt/s.
+                        Speed(Y) = (PIDs_Stats(X).pkts / 3) '/3 => segundos
+                        Y += 1
+                    End If
+                Next
+                Dim Title As String = "Stats (" & PIDs.Count & " Active PIDs / " & SC & " scrambled)"
+                SetGraphConfig(graphRF, PIDs, Speed, Title)
+            Loop
+            TS.StatsFLAG = False
+
+        Else
+            graphRF.GraphPane.Title.Text = "No data! Please lock a TP before use this feature!"
+            graphRF.Refresh()
+        End If
+    End Sub
+
+    Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
+        If IsPro Then
+            If work_timer.IsBusy Then
+                work_timer.CancelAsync()
+                btnRefresh.Enabled = False
+                btnRefresh.Text = "Stopping ..."
+            Else
+                work_timer.RunWorkerAsync()
+                btnRefresh.Text = "Stop refreshing"
+            End If
+        Else
+            ShowMSG()
+        End If
+    End Sub
+
+    Private Sub work_timer_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles work_timer.RunWorkerCompleted
+        btnRefresh.Text = "Start refreshing"
+        btnRefresh.Enabled = True
+    End Sub
+
+    Private Sub graphRF_Load(sender As Object, e As EventArgs) Handles graphRF.Load
+
+    End Sub
+
+    Private Function graphRF_PointValueEvent(sender As ZedGraphControl, pane As GraphPane, curve As CurveItem, iPt As Integer) As String Handles graphRF.PointValueEvent
+        ' KBPS holds the bar value, which is packets per second, so the unit thresholds below are
+        ' in pkt/s.
+        Dim KBPS As Double = curve(iPt).Y
+        Dim Result As String
+        Dim BPS As Double
+        Dim Unity As String
+
+
+        If KBPS <= 10 Then
+            Unity = "bps"
+            ' Each packet is 188 bytes, or 1504 bits. For example, 500 pkt/s gives 752000 bps,
+            ' which is 734.375 Kbps.
+            BPS = Math.Round(curve(iPt).Y * 188 * 8, 3)
+        ElseIf KBPS <= 500 Then
+            Unity = "Kbps"
+            BPS = Math.Round(((((curve(iPt).Y * 188) * 8) / 1024)), 3)
+        Else
+            Unity = "Mbps"
+            BPS = Math.Round(((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3)) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
+        End If
+        ' Guards against PIDs having been resized by the worker between drawing and hovering.
+        If UBound(PIDs) >= curve(iPt).X - 1 Then
+            Result = "PID: " & PIDs(curve(iPt).X - 1) & ", Speed: ~ " & BPS & " " & Unity
+        Else
+            Result = String.Empty
+        End If
+
+        Return Result
+    End Function
+
+
+End Class
