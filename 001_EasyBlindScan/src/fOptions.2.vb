@@ -173,7 +173,7 @@ Partial Public Class fOptions
         IniConfig.SetKeyValue("RFScan", "width", CStr(LineWidth), "")
 
         AccurateRFScan = chkAccurateRFScan.Checked
-        DiseqcMode = cDISEQCMode.SelectedIndex
+        mod_VARS.DiseqcMode = cDISEQCMode.SelectedIndex
 
         ' Each stream table has its own enable flag and timeout. Both are kept in memory here and
         ' written to the TSA section below.

@@ -548,7 +548,7 @@ Partial Public Class fOptions
         ' Each buffer must hold whole 188-byte transport stream packets. The remainder is dropped,
         ' so 65500 leaves 76 and becomes 65424, which is 348 packets. Rounding down can never push
         ' the value past Maximum.
-        Math.DivRem(nNetBufferSize.Value, 188, reminder)
+        Math.DivRem(CInt(nNetBufferSize.Value), 188, reminder)
         If reminder > 0 Then 'potrebbe dare problemi
             If MessageBox.Show("The current buffer size isn't multiple of 188. Do you want that EBSpro fix it?", "Buffer size", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 'fix (se va ok sostituire il valore)

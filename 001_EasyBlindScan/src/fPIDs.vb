@@ -179,7 +179,7 @@ Public Class fPIDs
             BPS = Math.Round(((((curve(iPt).Y * 188) * 8) / 1024)), 3)
         Else
             Unity = "Mbps"
-            BPS = Math.Round(((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3)) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
+            BPS = Math.Round((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
         End If
         ' Guards against PIDs having been resized by the worker between drawing and hovering.
         If UBound(PIDs) >= curve(iPt).X - 1 Then

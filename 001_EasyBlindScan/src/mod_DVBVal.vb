@@ -2,7 +2,7 @@
 ''' Each function turns one raw tuner value into display text. A code that a Select does not list is
 ''' returned as its number, so unlisted values still show something.
 ''' </summary>
-Module mod_DVBVal
+Public Module mod_DVBVal
     Public Function Freq(Value As Double, Optional ByVal ShowText As Boolean = False, Optional ByVal ReturnDecimals As Boolean = True) As String
         Select Case ReturnDecimals
             Case True

@@ -5,7 +5,7 @@ Imports LibVLCSharp.Shared
 ''' Module members are single process-wide instances that any form or thread can reach without
 ''' qualification.
 ''' </summary>
-Module mod_VARS
+Public Module mod_VARS
 
 #Region "DATA CLASS BUILDER"
 
