@@ -1,0 +1,81 @@
+''' <summary>
+''' Tuning through mod_DLL and the stand-in tuner (stubs/StreamReader, its default transponders.txt).
+''' </summary>
+Public Class TunerTests
+
+    Private Shared Sub OpenTuner()
+        SD.LNB.LOF1 = 9750000 : SD.LNB.LOF2 = 10600000 : SD.LNB.LOFSW = 11700000
+        SD.LNB.START_RANGE = 10700 : SD.LNB.STOP_RANGE = 12750
+        SD.SETTINGS.SmartTune = False
+        Assert.True(StartDevice())
+        Assert.Equal(SD.DEVICES(0).name, SD.DEVICE.name)
+    End Sub
+
+    ''' <summary>
+    ''' Runs f while a timer on this thread closes the message box that IsValidFreq shows.
+    ''' </summary>
+    Private Shared Function ClosingMessageBoxes(Of T)(f As Func(Of T)) As T
+        Using tm As New System.Windows.Forms.Timer With {.Interval = 300}
+            AddHandler tm.Tick, Sub()
+                                    For Each frm In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                        frm.Close()
+                                    Next
+                                End Sub
+            tm.Start()
+            Return f()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub BLScanFunc_FindsFirstTransponderOnThePolarisation_NothingInEmptyRange()
+        OpenTuner()
+        Dim res As SEARCH_RESULT_PLUS
+        Assert.True(BLScanFunc(10700000, 1000000, POLARIZATION.POL_H, 2000, res))
+        Assert.Equal(11479000UI, res.Freq)
+        Assert.Equal(27500000UI, res.SR)
+        Assert.Equal(SD.DEVICE.name, res.Device)
+        Assert.Equal(res.Freq, SD.MANUALTUNER.CurrentFreq)
+
+        Assert.False(BLScanFunc(11100000, 300000, POLARIZATION.POL_V, 2000, res))
+        Assert.Equal(11479000UI, res.Freq)
+    End Sub
+
+    <Fact>
+    Public Sub SetChannelFunc_NoDevice_Ok_AlreadySet_Failed_OutOfRange()
+        Dim t As New SetChannelParams With {.SetFreq = 11038000, .SetPol = POLARIZATION.POL_V, .SetSR = 22000000}
+        SD.DEVICE = New ClsDevice
+        Assert.Equal(enumTunerResult.NO_DEV, SetChannelFunc(t))
+
+        OpenTuner()
+        Assert.Equal(enumTunerResult.OK, SetChannelFunc(t))
+        Assert.True(SD.TUNER.Lock)
+        Assert.Equal(11038000UI, SD.TUNER.Freq)
+        Assert.Equal(12.5, SD.TUNER.SNR)
+
+        SD.SETTINGS.SmartTune = True
+        Assert.Equal(enumTunerResult.FREQ_ALREADY_SET, SetChannelFunc(t))
+        SD.SETTINGS.SmartTune = False
+
+        t.SetSR = 27500000
+        Assert.Equal(enumTunerResult.TUNER_FAILED, SetChannelFunc(t))
+
+        t.SetFreq = 13000000
+        Assert.Equal(enumTunerResult.NO_VALID_FREQ, ClosingMessageBoxes(Function() SetChannelFunc(t)))
+    End Sub
+
+    <Fact>
+    Public Sub StartStream_DeliversTheLockedTransponderIntoDVBStream()
+        OpenTuner()
+        Dim t As New SetChannelParams With {.SetFreq = 12604000, .SetPol = POLARIZATION.POL_H, .SetSR = 22000000}
+        Assert.Equal(enumTunerResult.OK, SetChannelFunc(t))
+        Assert.True(TS.StartStream(True))
+        Try
+            Threading.Thread.Sleep(1000)
+            Assert.True(TS.StreamSize > 0)
+            Assert.True(SD.TS.TSPacket_LEN > 0 And SD.TS.TSPacket_LEN Mod 188 = 0)
+        Finally
+            Assert.True(TS.StartStream(False))
+        End Try
+    End Sub
+
+End Class
