@@ -329,6 +329,11 @@ Public Class cls_DVBStream
                     StreamSize = 0
                     D("Successfull set Filter " & Filter8192 & " - " & RO.FULL_TS_PID)
                     SD.SIGNAL.IsSetPIDFilter = True
+                    ' The filter's watcher sets SD.SIGNAL.IsPIDFilterWorking; it runs once for the program.
+                    If (Filter.TH_BackgroundTSWork.ThreadState And Threading.ThreadState.Unstarted) <> 0 Then
+                        Filter.TH_BackgroundTSWork.IsBackground = True
+                        Filter.TH_BackgroundTSWork.Start()
+                    End If
                     Return True
                 End If
                 D("Failed to set Filter", DebugType.ShowError)
@@ -436,6 +441,13 @@ Public Class cls_DVBStream
             Do While chunk_pos <= totalLen
                 If chunk_pos = Len Then Exit Do
                 Array.ConstrainedCopy(Data, chunk_pos, TSPacket, 0, 188)
+                ' fPIDs' per-PID packet and scrambled counts.
+                Dim stats() As mod_VARS.PID_STATS_STRC = MyPIDS_Stats
+                If StatsFLAG AndAlso stats IsNot Nothing Then
+                    Dim pid As Integer = (TSPacket(1) And &H1F) * 256 + TSPacket(2)
+                    stats(pid).pkts += 1
+                    If (TSPacket(3) And &HC0) <> 0 Then stats(pid).enc += 1
+                End If
 
                 If Filter.Work(TSPacket, 188) Then
                     ' StreamSize counts only packets that pass Filter.

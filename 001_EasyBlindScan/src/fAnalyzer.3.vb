@@ -537,7 +537,7 @@ Partial Public Class fAnalyzer
     ''' <summary>
     ''' A middle click toggles floating mode, except while in full screen.
     ''' </summary>
-    Private Sub pnlOverVideo_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub pnlOverVideo_MouseClick(sender As Object, e As MouseEventArgs) Handles pnlOverVideo.MouseClick
         If e.Button = MouseButtons.Middle And VideoModeStatus <> VideoOutputMode.FullScreen Then
             FloatingWindowToolStripMenuItem_Click(sender, e)
         End If
@@ -548,7 +548,7 @@ Partial Public Class fAnalyzer
     ''' gives 105, which is stored as 100. A value of -1 means the level is first read back from the
     ''' player.
     ''' </summary>
-    Private Sub pnlOverVideo_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlOverVideo_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles pnlOverVideo.MouseWheel
         If vlc IsNot Nothing Then
             D("scroll " & e.Delta, DebugType.ShowDate, 0)
             If current_vol = -1 Then
@@ -569,14 +569,14 @@ Partial Public Class fAnalyzer
 
     End Sub
 
-    Private Sub pnlOverVideo_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub pnlOverVideo_MouseUp(sender As Object, e As MouseEventArgs) Handles pnlOverVideo.MouseUp
         If FloatingWindowToolStripMenuItem.Checked Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 isMouseDown = False
             End If
         End If
     End Sub
-    Private Sub pnlOverVideo_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlOverVideo_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles pnlOverVideo.MouseMove
         If FloatingWindowToolStripMenuItem.Checked Then
             If isMouseDown Then
                 Dim mousePos = Control.MousePosition
@@ -588,19 +588,19 @@ Partial Public Class fAnalyzer
 
     End Sub
 
-    Private Sub PlayAVToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PlayAVToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PlayAVToolStripMenuItem.Click
         PlaySelectedService()
     End Sub
 
-    Private Sub pnlOverVideo_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub pnlOverVideo_Paint(sender As Object, e As PaintEventArgs) Handles pnlOverVideo.Paint
 
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
     End Sub
 
-    Private Sub OpenTSFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OpenTSFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenTSFileToolStripMenuItem.Click
         LoadTSFile()
     End Sub
 
@@ -608,7 +608,7 @@ Partial Public Class fAnalyzer
     ''' The PNG name is built from the device, orbital position and service, so each combination has
     ''' a single file path. The file's existence is checked before Explorer is asked to select it.
     ''' </summary>
-    Private Sub TakeScreenshotToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TakeScreenshotToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TakeScreenshotToolStripMenuItem.Click
 
         Try
             If vlc_mp.IsPlaying Then
@@ -635,7 +635,7 @@ Partial Public Class fAnalyzer
     ''' minus that point. For example, a press at (30, 12) with the cursor at (500, 300) places the
     ''' form at (470, 288).
     ''' </summary>
-    Private Sub pnlOverVideo_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub pnlOverVideo_MouseDown(sender As Object, e As MouseEventArgs) Handles pnlOverVideo.MouseDown
         If FloatingWindowToolStripMenuItem.Checked Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 mouseOffset = New Point(-e.X, -e.Y)
@@ -648,7 +648,7 @@ Partial Public Class fAnalyzer
 
     End Sub
 
-    Private Sub pnlOverVideo_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub pnlOverVideo_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles pnlOverVideo.MouseDoubleClick
         FullScreenToolStripMenuItem_Click(sender, e)
     End Sub
 
@@ -677,14 +677,14 @@ Partial Public Class fAnalyzer
     ''' <summary>
     ''' Clears the SYNC, TEI and CC counters shown in the status bar.
     ''' </summary>
-    Private Sub lblTSInfo_Click(sender As Object, e As EventArgs)
+    Private Sub lblTSInfo_Click(sender As Object, e As EventArgs) Handles lblTSInfo.Click
         TS.Filter.SYNC_Counter = 0
         TS.Filter.TEI_Counter = 0
         TS.Filter.CC_Counter = 0
         lblTSInfo.Text = "TS stats reset!"
     End Sub
 
-    Private Sub SetBISSDCWKeyToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetBISSDCWKeyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetBISSDCWKeyToolStripMenuItem.Click
         SetCWBISSKeyMenuItem_Click(sender, e)
     End Sub
 
@@ -693,7 +693,7 @@ Partial Public Class fAnalyzer
     ''' the polarization name. A Yes result turns CW/BISS management on, any other result turns it
     ''' off, and any exception only beeps.
     ''' </summary>
-    Private Sub SetCWBISSKeyMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetCWBISSKeyMenuItem_Click(sender As Object, e As EventArgs) Handles SetCWBISSKeyMenuItem.Click
         Try
             If SD.TUNER.Lock Then
                 fKeys.txtIDKey.Text = SD.TUNER.SatID & "|" & SD.TUNER.Freq & "|" & Pol(SD.TUNER.Pol).Substring(0, 1)

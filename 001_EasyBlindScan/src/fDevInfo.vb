@@ -21,7 +21,7 @@ Public Class fDevInfo
     ''' </summary>
     Public Function GetInHex(ByVal myByte As Byte) As String
         Dim s As String = String.Empty
-        If myByte < 10 Then
+        If myByte < 16 Then
             s = CStr(0)
         End If
         s += myByte.ToString("x")

@@ -228,6 +228,114 @@ Partial Public Class fOptions
         ' Nothing above calls Save, so the file is written once, after every key has been set.
         IniConfig.Save()
     End Sub
+    ''' <summary>
+    ''' Puts the keys SaveOptions writes back into the panels; a missing key keeps the control's value.
+    ''' </summary>
+    Public Sub LoadOptions()
+        txtSatListFormat.Text = IniConfig.GetKeyValue("Misc", "SatListFormat", txtSatListFormat.Text)
+        LoadNum(nMobilePort, "Misc", "MobilePort")
+        LoadChk(chkMobile, "Misc", "Mobile")
+        LoadChk(chkEnableSignalMonitor, "Misc", "EnableSignalMonitor")
+        LoadChk(chkEnableTSAnalyzer, "Misc", "EnableTSAnalyzer")
+        LoadChk(chkCheckForUpdates, "Misc", "CheckForUpdates")
+        LoadChk(chkStartLastDeviceInUse, "Misc", "AutoStartDevice")
+        LoadChk(chkEnableWeather, "Misc", "EnableWeather")
+        SD.MISC.Weather_Code = IniConfig.GetKeyValue("Misc", "Weather_Code", SD.MISC.Weather_Code)
+        SD.MISC.Weather_Unit = CInt(IniConfig.GetKeyValue("Misc", "Weather_Unit", SD.MISC.Weather_Unit))
+        LoadChk(chkProfSortBySatID, "Misc", "Sort_Profiles")
+        LoadChk(chkWorkaround_LR_to_HV, "Misc", "LRasHV")
+        LoadChk(chkForceLNBpoweroff, "Misc", "ForceLNBpowerOff")
+        LoadChk(chkSmartTune, "Misc", "SmartTune")
+        LoadChk(chkForce18V, "Misc", "Force18V")
+        chkShowBetaVersions.Checked = (CInt(IniConfig.GetKeyValue("Misc", "ShowStableVersions", 1)) = 0)
+        LoadIdx(cTabModeSA, "Misc", "SA_TabMode")
+        LoadChk(chkFakeTune, "Misc", "FakeTune")
+        LoadChk(chkProBER, "Analyzer", "ProBER")
+        LoadNum(nLOFCorrection, "LNB", "LOFCorrection")
+
+        ' Lat/Long are stored with "."; fOptions_Load copies SD.USALS into nLat/nLong.
+        SD.USALS.Latitude = Val(IniConfig.GetKeyValue("USALS", "Lat", Str(SD.USALS.Latitude)))
+        SD.USALS.Longitude = Val(IniConfig.GetKeyValue("USALS", "Long", Str(SD.USALS.Longitude)))
+        SD.USALS.Country = IniConfig.GetKeyValue("USALS", "Country", SD.USALS.Country)
+        SD.USALS.City = IniConfig.GetKeyValue("USALS", "City", SD.USALS.City)
+        If CityList_Arr.Count = 0 Then LoadCityListToArray()
+        If CityList_Arr.Count > 0 Then
+            LoadCountryListToComboBox(cCountryList, SD.USALS.Country)
+            LoadCityListToComboBox(cCityList, cCountryList.Text, SD.USALS.City)
+        End If
+        LoadChk(chkLimitSatListToHorizont, "USALS", "HorizontLimit")
+        LoadChk(chkMotorLimit, "USALS", "MotorLimit")
+        LoadNum(nLimitEast, "USALS", "EastLimit")
+        LoadNum(nLimitWest, "USALS", "WestLimit")
+        If CBool(IniConfig.GetKeyValue("USALS", "Mode", Not chkUseSTAB_USALS.Checked)) Then
+            chkSG2100_USALS.Checked = True
+        Else
+            chkUseSTAB_USALS.Checked = True
+        End If
+        LoadNum(nRotorSpeed13V, "USALS", "RotorSpeed13V")
+        LoadNum(nRotorSpeed18V, "USALS", "RotorSpeed18V")
+        LoadNum(nDiseqc1XRepeats, "DiSEqC", "Repeats")
+        cDISEQCMode.SelectedIndex = mod_VARS.DiseqcMode
+
+        LoadIdx(cBSMode, "BlindScan", "BLScanEngine")
+        LoadNum(nBlackList_Umbral, "BlindScan", "Umbral_BlackList")
+        LoadNum(nSF_Umbral, "BlindScan", "Umbral_SatFeeds")
+        LoadNum(nLastScan_Umbral, "BlindScan", "Umbral_LastScan")
+        LoadClr(btnColorNew, "ColorTPNew")
+        LoadClr(btnColorOld, "ColorTPOld")
+        LoadClr(btnBackColorList, "ColorTPBackColor")
+        LoadClr(btnSF1H, "ColorSF1H")
+        LoadClr(btnSF24H, "ColorSF24H")
+        LoadClr(btnBlackListColor, "ColorBlackList")
+        LoadIdx(cDoubleClickBehaviorBSlist, "BlindScan", "DoubleClickAction")
+        LoadIdx(cDefaultTSAPlayer, "BlindScan", "DoubleClickActionService")
+        LoadChk(chkSaveTransponders, "BlindScan", "AutoSaveTPs")
+        LoadIdx(cTPFormat, "BlindScan", "Format")
+        txtSaveTranspondersPath.Text = IniConfig.GetKeyValue("BlindScan", "AutoReportPath", txtSaveTranspondersPath.Text)
+        LoadChk(chkOTFS, "BlindScan", "OTFS")
+        LoadNum(nOTF_DValue, "BlindScan", "OTFS_Val")
+        LoadNum(nOTF_AutoIncre, "BlindScan", "OTFS_Inc")
+        LoadNum(nOTF_StartValidVal, "BlindScan", "OTFS_Str")
+        LoadNum(nBSMinCW, "BlindScan", "MinCW")
+        LoadNum(nDupTP_kHz, "BlindScan", "DupTP")
+        LoadChk(chkAutoScroll, "BlindScan", "AutoScroll")
+        txtInfoFormat.Text = IniConfig.GetKeyValue("BlindScan", "InfoFormat", txtInfoFormat.Text)
+        txtCopyPattern.Text = IniConfig.GetKeyValue("General", "CopyPattern", txtCopyPattern.Text).Replace("{crlf}", vbCrLf)
+
+        LoadChk(chkAccurateRFScan, "RFScan", "Accurate")
+        If cRFColorScheme.Items.Count = 0 Then cRFColorScheme.Items.AddRange([Enum].GetNames(GetType(fMain.RFSchemeEnum)))
+        LoadIdx(cRFColorScheme, "RFScan", "ColorScheme")
+        LoadNum(nRFGraphWidth, "RFScan", "width")
+
+        LoadChk(chkScanPAT, "TSA", "PAT")
+        LoadChk(chkScanPMT, "TSA", "PMT")
+        LoadChk(chkScanSDT, "TSA", "SDT")
+        LoadChk(chkScanCAT, "TSA", "CAT")
+        LoadChk(chkScanNIT, "TSA", "NIT")
+        LoadNum(nTimeoutPAT, "TSA", "PAT_timeout")
+        LoadNum(nTimeoutPMT, "TSA", "PMT_timeout")
+        LoadNum(nTimeoutSDT, "TSA", "SDT_timeout")
+        LoadNum(nTimeoutCAT, "TSA", "CAT_timeout")
+        LoadNum(nTimeoutNIT, "TSA", "NIT_timeout")
+        LoadChk(chkTSAonTheFly, "TSA", "LoadTSA_OnTheFly")
+        LoadChk(chkShowDebugNodeTSA, "TSA", "TSA_DEBUG")
+        LoadChk(chkCombineFreeCA_CA_Descriptor, "TSA", "CombineFreeCA_Descriptor")
+        LoadChk(chkFilterPID18, "TSA", "FilterPID18")
+        LoadChk(chkRawDataHandlingTS, "TSA", "RAW")
+    End Sub
+    Private Sub LoadChk(ByVal chk As CheckBox, ByVal section As String, ByVal key As String)
+        chk.Checked = CBool(IniConfig.GetKeyValue(section, key, chk.Checked))
+    End Sub
+    Private Sub LoadNum(ByVal n As NumericUpDown, ByVal section As String, ByVal key As String)
+        n.Value = CDec(IniConfig.GetKeyValue(section, key, n.Value))
+    End Sub
+    Private Sub LoadIdx(ByVal c As ComboBox, ByVal section As String, ByVal key As String)
+        Dim i As Integer = CInt(IniConfig.GetKeyValue(section, key, c.SelectedIndex))
+        If i < c.Items.Count Then c.SelectedIndex = i
+    End Sub
+    Private Sub LoadClr(ByVal btn As Button, ByVal key As String)
+        btn.BackColor = Color.FromArgb(CInt(IniConfig.GetKeyValue("BlindScan", key, btn.BackColor.ToArgb)))
+    End Sub
     Private Sub btnArg_Click(sender As Object, e As EventArgs) Handles btnArg.Click
     End Sub
     Private Sub btnArg_MouseClick(sender As Object, e As MouseEventArgs) Handles btnArg.MouseClick

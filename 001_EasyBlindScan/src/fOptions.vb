@@ -118,7 +118,7 @@ Partial Public Class fOptions
 
     End Sub
 
-    Private Sub fOptions_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub fOptions_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Cancelling keeps this form instance and its control state alive so it can be shown
         ' again.
@@ -129,12 +129,15 @@ Partial Public Class fOptions
     End Sub
 
 
-    Private Sub fOptions_Load(sender As Object, e As EventArgs)
+    Private Sub fOptions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The window copies the main form's TopMost so it is not hidden behind it.
         Me.TopMost = fMain.TopMost
 
         tree.ExpandAll()
+
+        OpenDeviceConfig()
+        LoadOptions()
 
 
         lblCopyPatternSample.Text = All_Vars

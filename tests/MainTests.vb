@@ -1,0 +1,69 @@
+''' <summary>
+''' The main window's start, blind scan and checks, through the shipped settings and the stand-in tuner.
+''' </summary>
+Public Class MainTests
+
+    Private Shared Function Started() As fMain
+        Dim f As New fMain
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Sub WaitFor(done As Func(Of Boolean))
+        Dim clock As Stopwatch = Stopwatch.StartNew
+        Do Until done() OrElse clock.ElapsedMilliseconds > 20000
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub Start_OpensTheTunerAndListsAndLoadsTheShippedProfiles()
+        Using f As fMain = Started()
+            Assert.True(SD.DEVICE.isOn)
+            Assert.Contains("Astra 19.2E", f.cGlobalProfiles.Items.Cast(Of String))
+            Assert.Contains("Hotbird 13.0E", f.cGlobalProfiles.Items.Cast(Of String))
+            f.cGlobalProfiles.SelectedItem = "Hotbird 13.0E"
+            Assert.Equal("0130", SD.PROFILE.SATID)
+            Assert.Equal(11700000, SD.LNB.LOFSW)
+            Assert.Equal(10700, SD.LNB.START_RANGE)
+            Assert.Equal(2, f.cSatList.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BlindScan_ListsAndSavesTheTransponders_EndsInScanDone()
+        Using f As fMain = Started()
+            f.cGlobalProfiles.SelectedItem = "Astra 19.2E"
+            f.btnStartBS_Click(Nothing, EventArgs.Empty)
+            WaitFor(Function() BLScanStatus = BLScanStates.ScanDone OrElse BLScanStatus = BLScanStates.Stopped)
+            Assert.Equal(BLScanStates.ScanDone, CType(BLScanStatus, BLScanStates))
+            Assert.False(BLScan_Busy)
+            Dim listed = f.lstBLScan.Items.Cast(Of System.Windows.Forms.ListViewItem).Select(Function(i) CType(i.Tag, SEARCH_RESULT_PLUS).Freq)
+            Assert.Equal({11479000UI, 12604000UI, 11038000UI}, listed)
+
+            Dim scans() As ComboBoxItem = Nothing, saved() As SEARCH_RESULT_PLUS = Nothing, n As Integer
+            Assert.True(BD_LoadReportsList(SD.PROFILE.ProfileID, "0192", scans, True))
+            Assert.True(BD_LoadTransponders(TableName, SD.PROFILE.ProfileID, "0192", CLng(scans.Last.Value), saved, n))
+            Assert.Equal(listed.OrderBy(Function(x) x), saved.Select(Function(s) s.Freq).OrderBy(Function(x) x))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckBasics_RefusesWithoutDeviceOrLock()
+        Using f As New fMain
+            Dim why As String = ""
+            SD.DEVICE = New ClsDevice
+            Assert.False(f.CheckBasics(why))
+            Assert.Equal("No device started.", why)
+            Assert.True(StartDevice())
+            SD.TUNER = New SEARCH_RESULT_PLUS
+            SD.SIGNAL.Lock = False
+            Assert.False(f.CheckBasics(why))
+            Assert.StartsWith("No signal locked", why)
+            SD.TUNER.Lock = True
+            Assert.True(f.CheckBasics(why))
+        End Using
+    End Sub
+
+End Class
