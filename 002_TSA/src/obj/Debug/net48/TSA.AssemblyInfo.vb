@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("TSA"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+d8d38a7789bc5dd4cdcc863c49193dd2bf460209"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+101d24cbe5892a195d7202069ffa58086b7ab48a"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("TSA"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("TSA"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
