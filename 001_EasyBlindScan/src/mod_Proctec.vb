@@ -35,10 +35,10 @@ Public Module mod_Proctec
     End Property
 
     ''' <summary>
-    ''' Checks a licence with the registration server: a form POST of mail and pass. Only a 200
-    ''' answer whose body is "OK" confirms it; 401/403 refuse it, 404 is Not_found, and no answer
-    ''' at all (or online False) is No_Network_Adapter. A confirmed licence's mail and password are
-    ''' kept in the registry for fBuy.
+    ''' Checks a licence with the registration server: a POST of mail and pass through httpFunc.
+    ''' Only a 200 answer whose body is "OK" confirms it; 401/403 refuse it, 404 is Not_found, and
+    ''' no answer at all (or online False) is No_Network_Adapter. A confirmed licence's mail and
+    ''' password are kept in the registry for fBuy.
     ''' </summary>
     Public Function CUL(ByVal mail As String, ByVal pass As String, ByVal online As Boolean) As Cul_Errors
         Try
@@ -46,24 +46,13 @@ Public Module mod_Proctec
                 Return Cul_Errors.Invalid_data_input
             End If
             If Not online Then Return Cul_Errors.No_Network_Adapter
-            Dim answer As String
-            Using wc As New Net.WebClient
-                Dim form As New System.Collections.Specialized.NameValueCollection
-                form.Add("mail", mail.Trim)
-                form.Add("pass", pass)
-                answer = System.Text.Encoding.UTF8.GetString(wc.UploadValues(SD.URLS.reg_server, "POST", form))
-            End Using
-            If answer.Trim <> "OK" Then Return Cul_Errors.Malformed_data
-            confirmed = True
-            SD.SECURITY.ID = mail.Trim
-            SD.SECURITY.Password = pass
-            If Not (regedit.save_reg("Mail", SD.SECURITY.ID) And regedit.save_reg("Pass", SD.SECURITY.Password)) Then Return Cul_Errors.Cant_save
-            Return Cul_Errors.OK
-        Catch ex As Net.WebException
-            D("CUL: " & ex.Status.ToString & " " & ex.Message, DebugType.ShowError)
-            Dim resp As Net.HttpWebResponse = TryCast(ex.Response, Net.HttpWebResponse)
-            If resp Is Nothing Then Return Cul_Errors.No_Network_Adapter
-            Select Case resp.StatusCode
+            ' httpFunc leaves the status as it was passed (0) when no answer arrives.
+            Dim status As Net.HttpStatusCode = 0
+            Dim answer As String = httpFunc(SD.URLS.reg_server, New Dictionary(Of String, String) From {{"mail", mail.Trim}, {"pass", pass}}, Nothing, StatusCode:=status)
+            Select Case status
+                Case Net.HttpStatusCode.OK
+                Case 0
+                    Return Cul_Errors.No_Network_Adapter
                 Case Net.HttpStatusCode.Unauthorized, Net.HttpStatusCode.Forbidden
                     Return Cul_Errors.Invalid_user_or_password
                 Case Net.HttpStatusCode.NotFound
@@ -71,6 +60,12 @@ Public Module mod_Proctec
                 Case Else
                     Return Cul_Errors.Unknown
             End Select
+            If answer.Trim <> "OK" Then Return Cul_Errors.Malformed_data
+            confirmed = True
+            SD.SECURITY.ID = mail.Trim
+            SD.SECURITY.Password = pass
+            If Not (regedit.save_reg("Mail", SD.SECURITY.ID) And regedit.save_reg("Pass", SD.SECURITY.Password)) Then Return Cul_Errors.Cant_save
+            Return Cul_Errors.OK
         Catch ex As Exception
             D("CUL: " & ex.Message, DebugType.ShowError)
             Return Cul_Errors.Crash
