@@ -253,9 +253,7 @@ Partial Public Class fOptions
         LoadChk(chkProBER, "Analyzer", "ProBER")
         LoadNum(nLOFCorrection, "LNB", "LOFCorrection")
 
-        ' Lat/Long are stored with "."; fOptions_Load copies SD.USALS into nLat/nLong.
-        SD.USALS.Latitude = Val(IniConfig.GetKeyValue("USALS", "Lat", Str(SD.USALS.Latitude)))
-        SD.USALS.Longitude = Val(IniConfig.GetKeyValue("USALS", "Long", Str(SD.USALS.Longitude)))
+        ' Lat/Long are read into SD.USALS at the start (fMain); fOptions_Load copies them into nLat/nLong.
         SD.USALS.Country = IniConfig.GetKeyValue("USALS", "Country", SD.USALS.Country)
         SD.USALS.City = IniConfig.GetKeyValue("USALS", "City", SD.USALS.City)
         If CityList_Arr.Count = 0 Then LoadCityListToArray()
