@@ -27,6 +27,8 @@ Partial Class fMain
         Me.AVOutputToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CWBISSManagementToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RawDataHandlingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LastScanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BlackListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeviceInfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -39,6 +41,11 @@ Partial Class fMain
         Me.nLOF2 = New System.Windows.Forms.NumericUpDown()
         Me.nLOFSW = New System.Windows.Forms.NumericUpDown()
         Me.btnStartBS = New System.Windows.Forms.Button()
+        Me.cOutput = New System.Windows.Forms.ComboBox()
+        Me.mnuList = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.AddToBlackListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RemoveFromBlackListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RemoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.lstBLScan = New System.Windows.Forms.ListView()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.lblstatus = New System.Windows.Forms.ToolStripStatusLabel()
@@ -57,7 +64,7 @@ Partial Class fMain
         '
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SignalAnalyzerToolStripMenuItem, Me.ProfilesToolStripMenuItem, Me.PIDsManagementToolStripMenuItem, Me.PIDStatsToolStripMenuItem, Me.AVOutputToolStripMenuItem, Me.CWBISSManagementToolStripMenuItem, Me.RawDataHandlingToolStripMenuItem})
+        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SignalAnalyzerToolStripMenuItem, Me.ProfilesToolStripMenuItem, Me.PIDsManagementToolStripMenuItem, Me.PIDStatsToolStripMenuItem, Me.AVOutputToolStripMenuItem, Me.CWBISSManagementToolStripMenuItem, Me.RawDataHandlingToolStripMenuItem, Me.LastScanToolStripMenuItem, Me.BlackListToolStripMenuItem})
         Me.ToolsToolStripMenuItem.Text = "Tools"
         Me.SignalAnalyzerToolStripMenuItem.Text = "Signal Analyzer"
         Me.ProfilesToolStripMenuItem.Text = "Profiles / Multi-Sat scan"
@@ -68,6 +75,10 @@ Partial Class fMain
         Me.CWBISSManagementToolStripMenuItem.Text = "CW/BISS management"
         Me.RawDataHandlingToolStripMenuItem.CheckOnClick = True
         Me.RawDataHandlingToolStripMenuItem.Text = "Raw data handling (TS)"
+        Me.LastScanToolStripMenuItem.CheckOnClick = True
+        Me.LastScanToolStripMenuItem.Text = "Last scan colours"
+        Me.BlackListToolStripMenuItem.CheckOnClick = True
+        Me.BlackListToolStripMenuItem.Text = "Blacklist colours"
         Me.OptionsToolStripMenuItem.Text = "Options"
         Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DeviceInfoToolStripMenuItem, Me.RegisterToolStripMenuItem})
         Me.HelpToolStripMenuItem.Text = "Help"
@@ -76,9 +87,9 @@ Partial Class fMain
         '
         'boxBLScanOptions
         '
-        Me.boxBLScanOptions.Controls.AddRange(New System.Windows.Forms.Control() {Me.cGlobalProfiles, Me.cSatList, Me.Label1, Me.nLOF1, Me.nLOF2, Me.nLOFSW, Me.btnStartBS})
+        Me.boxBLScanOptions.Controls.AddRange(New System.Windows.Forms.Control() {Me.cGlobalProfiles, Me.cSatList, Me.Label1, Me.nLOF1, Me.nLOF2, Me.nLOFSW, Me.btnStartBS, Me.cOutput})
         Me.boxBLScanOptions.Dock = System.Windows.Forms.DockStyle.Top
-        Me.boxBLScanOptions.Size = New System.Drawing.Size(900, 52)
+        Me.boxBLScanOptions.Size = New System.Drawing.Size(900, 80)
         Me.boxBLScanOptions.Text = "BlindScan"
         Me.cGlobalProfiles.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cGlobalProfiles.Location = New System.Drawing.Point(8, 20)
@@ -99,17 +110,25 @@ Partial Class fMain
         Me.btnStartBS.Location = New System.Drawing.Point(750, 18)
         Me.btnStartBS.Size = New System.Drawing.Size(90, 25)
         Me.btnStartBS.Text = "Start"
+        Me.cOutput.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cOutput.Location = New System.Drawing.Point(8, 50)
+        Me.cOutput.Size = New System.Drawing.Size(832, 21)
         '
         'lstBLScan
         '
         For Each c As String In {"Frequency", "SR", "Pol", "Std", "Mod", "Inv", "FEC", "RollOff", "Pilot", "Coding", "RF Level", "SNR", "Carrier", "BitRate", "Info"}
             Me.lstBLScan.Columns.Add(c, 70)
         Next
+        Me.lstBLScan.ContextMenuStrip = Me.mnuList
         Me.lstBLScan.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lstBLScan.FullRowSelect = True
         Me.lstBLScan.GridLines = True
         Me.lstBLScan.HideSelection = False
         Me.lstBLScan.View = System.Windows.Forms.View.Details
+        Me.mnuList.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToBlackListToolStripMenuItem, Me.RemoveFromBlackListToolStripMenuItem, Me.RemoveToolStripMenuItem})
+        Me.AddToBlackListToolStripMenuItem.Text = "Add to blacklist"
+        Me.RemoveFromBlackListToolStripMenuItem.Text = "Remove from blacklist"
+        Me.RemoveToolStripMenuItem.Text = "Remove (favorites / scans)"
         '
         'StatusStrip1
         '
@@ -175,4 +194,11 @@ Partial Class fMain
     Friend WithEvents work_BLScan As System.ComponentModel.BackgroundWorker
     Friend WithEvents wskListen As Winsock
     Friend WithEvents wskServer As Winsock
+    Friend WithEvents LastScanToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BlackListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents cOutput As ComboBox
+    Friend WithEvents mnuList As ContextMenuStrip
+    Friend WithEvents AddToBlackListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RemoveFromBlackListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RemoveToolStripMenuItem As ToolStripMenuItem
 End Class

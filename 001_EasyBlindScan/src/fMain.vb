@@ -76,6 +76,11 @@ Public Class fMain
         SD.USALS.WestLimit = CInt(IniConfig.GetKeyValue("USALS", "WestLimit", 80))
         RawDataHandlingToolStripMenuItem.Checked = CBool(IniConfig.GetKeyValue("TSA", "RAW", False))
         SD.SETTINGS.RawHandlingTS = RawDataHandlingToolStripMenuItem.Checked
+        SD.FILTERS.Umbral_LastScan = CInt(IniConfig.GetKeyValue("BlindScan", "Umbral_LastScan", 1000))
+        SD.FILTERS.Umbral_BlackList = CInt(IniConfig.GetKeyValue("BlindScan", "Umbral_BlackList", 1000))
+        LastScanToolStripMenuItem.Checked = CBool(IniConfig.GetKeyValue("BlindScan", "LastScan", True))
+        BlackListToolStripMenuItem.Checked = CBool(IniConfig.GetKeyValue("BlindScan", "BlackList", True))
+        Filters_CheckedChanged(Nothing, Nothing)
     End Sub
 
     Private Function ProfileIni(name As String) As IniFile
@@ -121,6 +126,7 @@ Public Class fMain
         SD.LNB.STOP_RFRANGE = CInt(ini.GetKeyValue("LNB", "StopRFRange", SD.LNB.STOP_RANGE))
         cSatList.SelectedItem = SatItem(ini, SD.PROFILE.NAME)
         lblstatus.Text = "Profile " & SD.PROFILE.NAME & ": " & SD.PROFILE.SATNAME & " " & SD.LNB.START_RANGE & "-" & SD.LNB.STOP_RANGE & " MHz " & msg
+        LoadOutput()
     End Sub
 
     ''' <summary>
@@ -220,6 +226,7 @@ Public Class fMain
 
     Private Sub work_BLScan_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles work_BLScan.RunWorkerCompleted
         BLScan_Busy = False
+        If e.Error Is Nothing AndAlso e.Result > 0 Then LoadOutput()
         btnStartBS.Text = "Start"
         Dim stopped As Boolean = e.Error IsNot Nothing OrElse work_BLScan.CancellationPending
         lblstatus.Text = If(e.Error IsNot Nothing, "Scan failed: " & e.Error.Message, If(stopped, "Scan stopped: ", "Scan done: ") & e.Result & " transponders")
@@ -370,6 +377,47 @@ Public Class fMain
     Private Sub RawDataHandlingToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles RawDataHandlingToolStripMenuItem.CheckedChanged
         SD.SETTINGS.RawHandlingTS = RawDataHandlingToolStripMenuItem.Checked
         IniConfig.SetKeyValue("TSA", "RAW", CStr(RawDataHandlingToolStripMenuItem.Checked))
+    End Sub
+
+    Private Sub Filters_CheckedChanged(sender As Object, e As EventArgs) Handles LastScanToolStripMenuItem.CheckedChanged, BlackListToolStripMenuItem.CheckedChanged
+        SD.FILTERS.LastScan = LastScanToolStripMenuItem.Checked
+        SD.FILTERS.BlackList = BlackListToolStripMenuItem.Checked
+        IniConfig.SetKeyValue("BlindScan", "LastScan", CStr(SD.FILTERS.LastScan))
+        IniConfig.SetKeyValue("BlindScan", "BlackList", CStr(SD.FILTERS.BlackList))
+    End Sub
+
+    ''' <summary>
+    ''' The profile's Output entries ("<>", favourites, its scans), the newest scan selected.
+    ''' </summary>
+    Private Sub LoadOutput()
+        Dim items As ComboBoxItem() = Nothing
+        If BD_LoadReportsList(SD.PROFILE.ProfileID, SD.PROFILE.SATID, items) Then LoadToComboBox(items, cOutput, If(IsNumeric(items.Last.Value), -1, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Lists the chosen entry with the profile's blacklist: nothing, the favourites or a scan
+    ''' (coloured against the scan before it).
+    ''' </summary>
+    Private Sub cOutput_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cOutput.SelectedIndexChanged
+        Dim v As Object = CType(cOutput.SelectedItem, ComboBoxItem).Value, scan As Boolean = IsNumeric(v), data As SEARCH_RESULT_PLUS() = Nothing
+        BD_LoadTransponders("BlackList", SD.PROFILE.ProfileID, SD.PROFILE.SATID, 0, SD.RES.BlackList)
+        lstBLScan.Items.Clear()
+        If (scan OrElse v = "Fav") AndAlso BD_LoadTransponders(If(scan, TableName, "Fav"), SD.PROFILE.ProfileID, SD.PROFILE.SATID, If(scan, CLng(v), 0), data) Then LoadToList(data, lstBLScan, If(scan, enumList_type.normal, enumList_type.favs), True, True, cOutput)
+    End Sub
+
+    ''' <summary>
+    ''' The selected transponders onto or off the blacklist, or out of the favourites or the scans
+    ''' of the profile (the one shown); the entry is listed again.
+    ''' </summary>
+    Private Sub ListMenu_Click(sender As Object, e As EventArgs) Handles AddToBlackListToolStripMenuItem.Click, RemoveFromBlackListToolStripMenuItem.Click, RemoveToolStripMenuItem.Click
+        Dim items As SEARCH_RESULT_PLUS() = Nothing, n As Integer
+        If Not MultiSelectedTagToSearchResult(lstBLScan, items, n) Then Exit Sub
+        If sender Is AddToBlackListToolStripMenuItem Then
+            BD_Save("BlackList", SD.PROFILE.ProfileID, SD.PROFILE.SATID, GetTimestampUtc(), 0, items)
+        Else
+            BD_RemoveItems(If(sender Is RemoveToolStripMenuItem, If(IsNumeric(CType(cOutput.SelectedItem, ComboBoxItem).Value), TableName, "Fav"), "BlackList"), items, SD.PROFILE.ProfileID)
+        End If
+        cOutput_SelectedIndexChanged(sender, e)
     End Sub
 
     ''' <summary>
