@@ -78,8 +78,9 @@ Public Class fMain
         SD.SETTINGS.RawHandlingTS = RawDataHandlingToolStripMenuItem.Checked
         SD.FILTERS.Umbral_LastScan = CInt(IniConfig.GetKeyValue("BlindScan", "Umbral_LastScan", 1000))
         SD.FILTERS.Umbral_BlackList = CInt(IniConfig.GetKeyValue("BlindScan", "Umbral_BlackList", 1000))
-        LastScanToolStripMenuItem.Checked = CBool(IniConfig.GetKeyValue("BlindScan", "LastScan", True))
-        BlackListToolStripMenuItem.Checked = CBool(IniConfig.GetKeyValue("BlindScan", "BlackList", True))
+        Dim lastScan As Boolean = CBool(IniConfig.GetKeyValue("BlindScan", "LastScan", True)), blackList As Boolean = CBool(IniConfig.GetKeyValue("BlindScan", "BlackList", True))
+        LastScanToolStripMenuItem.Checked = lastScan
+        BlackListToolStripMenuItem.Checked = blackList
         Filters_CheckedChanged(Nothing, Nothing)
     End Sub
 
