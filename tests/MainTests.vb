@@ -50,6 +50,34 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub SecondScan_ColoursTheFirstScansTranspondersOld_AndOutputListsEachScan()
+        ' A new default instance (whose group box LoadToComboBox titles) on this test's thread.
+        Global.EasyBlindScan.My.MyProject.Forms.fMain = Nothing
+        Dim f As fMain = Global.EasyBlindScan.My.MyProject.Forms.fMain
+        f.Show()
+        f.cGlobalProfiles.SelectedItem = "Astra 19.2E"
+        ' The first scan stops below 12604 H, which the second then finds new.
+        For Each stopMHz As Integer In {12000, 12750}
+            Threading.Thread.Sleep(1100)
+            SD.LNB.STOP_RANGE = stopMHz
+            f.btnStartBS_Click(Nothing, EventArgs.Empty)
+            WaitFor(Function() BLScanStatus = BLScanStates.ScanDone OrElse BLScanStatus = BLScanStates.Stopped)
+        Next
+        Dim colour = f.lstBLScan.Items.Cast(Of System.Windows.Forms.ListViewItem).ToDictionary(Function(i) CType(i.Tag, SEARCH_RESULT_PLUS).Freq, Function(i) i.ForeColor)
+        Assert.Equal({TPOldClr, TPOldClr, TPNewClr}, {colour(11038000UI), colour(11479000UI), colour(12604000UI)})
+
+        Dim entries = f.cOutput.Items.Cast(Of ComboBoxItem).Select(Function(i) i.Text).ToList
+        Assert.Equal({"<>", "Favorites"}, entries.Take(2))
+        Assert.Contains(" | 2 @ ", entries(entries.Count - 2))
+        Assert.Contains(" | 3 @ ", entries.Last)
+        Assert.Equal("Output (" & entries.Count - 2 & ")", f.boxBLScanOptions.Text)
+        f.cOutput.SelectedIndex = entries.Count - 2
+        Assert.Equal(2, f.lstBLScan.Items.Count)
+        f.cOutput.SelectedIndex = 0
+        Assert.Equal(0, f.lstBLScan.Items.Count)
+    End Sub
+
+    <Fact>
     Public Sub CheckBasics_RefusesWithoutDeviceOrLock()
         Using f As New fMain
             Dim why As String = ""
