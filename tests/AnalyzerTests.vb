@@ -81,6 +81,35 @@ Public Class AnalyzerTests
     End Sub
 
     <Fact>
+    Public Sub SignalBars_ShowTheLock_NoSignalAfterASearchFindsNothing()
+        TuneDT(11038000, POLARIZATION.POL_V, 22000)
+        WaitFor(Function() f.pBarSNR.Value > 0 And f.pBarLevel.Value > 0)
+        f.tabsAnalyzer.SelectedTab = f.tabBLScan
+        f.nSearchFreq.Value = 11200 : f.cSearchPol.SelectedIndex = POLARIZATION.POL_H
+        f.btnLockBLScan.PerformClick()
+        WaitFor(Function() f.btnLockBLScan.Enabled)
+        Assert.Equal("No carrier found.", f.lblLockTime.Text)
+        WaitFor(Function() f.pBarPresent.Value = 0)
+        Assert.Equal({0.0, 0.0, 0.0}, {f.pBarSNR.Value, f.pBarLevel.Value, f.pBarPreBER.Value})
+    End Sub
+
+    <Fact>
+    Public Sub MIS_ListsTheInputStreams_ChoosingOneFeedsItsStream()
+        ShowTSAnalyzer = True
+        TuneDT(11479000, POLARIZATION.POL_H, 27500)
+        Assert.Equal({CByte(1), CByte(2)}, f.cMIS.Items.Cast(Of Byte))
+        WaitFor(Function() f.tree_ts.Nodes.Count > 0 And Not f.work_tsa.IsBusy)
+        Assert.Equal("EBS Test 2 (Stand-in Sat)", f.tree_ts.Nodes(0).Text)
+        f.cMIS.SelectedIndex = 1
+        f.GetType().GetMethod("cMIS_SelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+        Assert.True(SD.SIGNAL.IsMISSel)
+        Threading.Thread.Sleep(200)
+        f.ReScanTSToolStripMenuItem.PerformClick()
+        WaitFor(Function() f.tree_ts.Nodes.Count > 0 And Not f.work_tsa.IsBusy)
+        Assert.Equal("EBS Test 1 (Stand-in Sat)", f.tree_ts.Nodes(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub TSAnalysis_ListsTheTunedServices_CopiesPatternAndVDRLine()
         ShowTSAnalyzer = True
         TuneDT(11038000, POLARIZATION.POL_V, 22000)

@@ -50,6 +50,47 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub BlindScan_StartPressedAgainStopsIt_EndsInStopped()
+        Using f As fMain = Started()
+            f.cGlobalProfiles.SelectedItem = "Astra 19.2E"
+            f.btnStartBS_Click(Nothing, EventArgs.Empty)
+            f.btnStartBS_Click(Nothing, EventArgs.Empty)
+            Assert.Equal("Stopping ...", f.lblstatus.Text)
+            WaitFor(Function() Not BLScan_Busy)
+            Assert.Equal(BLScanStates.Stopped, CType(BLScanStatus, BLScanStates))
+            Assert.StartsWith("Scan stopped: ", f.lblstatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClick_TunesAndShowsTheTransponderInTheAnalyzer_AlsoWhenOpen()
+        Using f As fMain = Started()
+            SD.SETTINGS.SmartTune = False
+            f.cGlobalProfiles.SelectedItem = "Astra 19.2E"
+            f.btnStartBS_Click(Nothing, EventArgs.Empty)
+            WaitFor(Function() Not BLScan_Busy)
+            DblClickAction = enum_DblClickAction.SA_TSA
+            Dim sa As fAnalyzer = Global.EasyBlindScan.My.MyProject.Forms.fAnalyzer
+            Try
+                For Each t In {({"11479.000", "EBS Test 2 (Stand-in Sat)"}), ({"12604.000", "EBS Test 1 (Stand-in Sat)"})}
+                    Dim row = f.lstBLScan.Items.Cast(Of System.Windows.Forms.ListViewItem).First(Function(i) i.Text = t(0))
+                    f.lstBLScan.SelectedItems.Clear()
+                    row.Selected = True
+                    f.GetType().GetMethod("lstBLScan_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+                    Assert.True(sa.Visible)
+                    Assert.Equal(t(0), sa.txtBS_freq.Text)
+                    WaitFor(Function() sa.tree_ts.Nodes.Count > 0 AndAlso Not sa.work_tsa.IsBusy)
+                    Assert.Equal(t(1), sa.tree_ts.Nodes(0).Text)
+                Next
+            Finally
+                sa.Close()
+                TS.StartStream(False)
+                DblClickAction = 0 : SA_TabFocus = 0
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CheckBasics_RefusesWithoutDeviceOrLock()
         Using f As New fMain
             Dim why As String = ""

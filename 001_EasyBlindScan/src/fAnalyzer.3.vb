@@ -176,8 +176,9 @@ Partial Public Class fAnalyzer
     End Sub
 
     ''' <summary>
-    ''' CheckBasics fills output with the reason when it fails. The filter window is shown once,
-    ''' owned by this form; if it is already visible, nothing happens.
+    ''' CheckBasics fills output with the reason when it fails. The filter window is owned by the
+    ''' main window, as from its Tools menu (under Mono a form whose owner changes is never seen
+    ''' again); if it is already visible, nothing happens.
     ''' </summary>
     Private Sub PIDsManagementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PIDsManagementToolStripMenuItem.Click
         Dim output As String = ""
@@ -186,7 +187,7 @@ Partial Public Class fAnalyzer
             Exit Sub
         End If
         If Not fDVBFilters.Visible Then
-            fDVBFilters.Show(Me)
+            fDVBFilters.Show(fMain)
         End If
     End Sub
 
@@ -208,7 +209,7 @@ Partial Public Class fAnalyzer
         End If
 
         If Not fDVBFilters.Visible Then
-            fDVBFilters.Show(Me)
+            fDVBFilters.Show(fMain)
         End If
     End Sub
 

@@ -174,9 +174,10 @@ Partial Public Class fAnalyzer
 
     ''' <summary>
     ''' The locked transponder is shown and, when the options enable it, its stream analysed; a PID
-    ''' filter set on the previous transponder's services no longer applies.
+    ''' filter set on the previous transponder's services no longer applies. The main window's
+    ''' double-click calls it after its tune.
     ''' </summary>
-    Private Sub TransponderLocked()
+    Friend Sub TransponderLocked()
         PutSignalInfo()
         TS.Filter.Reset(cls_PIDFiltering.enumReset.FILTERS_TO_DEFAULT, "New transponder (SA)")
         StreamAlldefaultToolStripMenuItem.Enabled = False
@@ -313,6 +314,8 @@ Partial Public Class fAnalyzer
                 SD.SIGNAL.BER = SD.TUNER.BER
                 SD.SIGNAL.RFLevel = SD.TUNER.RFLevel
                 SD.SIGNAL.Level = Math.Max(0, Math.Min(100, 100 + SD.TUNER.RFLevel))
+                ' No signal: SD.TUNER still holds the last transponder's readings.
+                If Not SD.SIGNAL.Present Then RestartAllSignalStats()
                 work_controlsRefresh.ReportProgress(0)
             End If
             Threading.Thread.Sleep(1000)
@@ -322,6 +325,7 @@ Partial Public Class fAnalyzer
     Private Sub work_controlsRefresh_ProgressChanged(sender As Object, e As ComponentModel.ProgressChangedEventArgs) Handles work_controlsRefresh.ProgressChanged
         If IsDisposed Then Exit Sub
         Dim s As mod_VARS.Signal = SD.SIGNAL, t As SEARCH_RESULT_PLUS = SD.TUNER
+        If Not s.Present Then t.preBER = s.BER
         Dim m As Double = mod_DVBfunc.Margin(s.SNR, t.StdType, t.ModType, t.FEC, t.Frame)
         Dim berBar = Function(b As Double) If(b <= 0, 20, Math.Max(0, Math.Min(20, -Math.Log10(b))))
         SD.SIGNAL.Quality = If(s.Lock, Math.Max(0, Math.Min(100, m * 100 / 15)), 0)
@@ -552,7 +556,7 @@ Partial Public Class fAnalyzer
     End Sub
 
     Private Sub TSASettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TSASettingsToolStripMenuItem.Click
-        If Not fOptions.Visible Then fOptions.Show(Me)
+        If Not fOptions.Visible Then fOptions.Show(fMain)
         fOptions.tree.SelectedNode = fOptions.tree.Nodes(4)
     End Sub
 

@@ -9,6 +9,12 @@ Public Class fMain
     ''' </summary>
     Public vlc_memorystream As IO.Stream
 
+    ''' <summary>
+    ''' Whether the last blind scan was stopped (read in DoWork: the worker's CancellationPending is
+    ''' cleared before RunWorkerCompleted).
+    ''' </summary>
+    Private BLScanStopped As Boolean
+
     Public Enum TuningEnabled
         OFF_
         ON_
@@ -209,6 +215,7 @@ Public Class fMain
             Loop
         Next
         If found.Count > 0 Then BD_Save(TableName, SD.PROFILE.ProfileID, SD.PROFILE.SATID, GetTimestampUtc(), clock.ElapsedMilliseconds, found.ToArray)
+        BLScanStopped = work_BLScan.CancellationPending
         e.Result = found.Count
     End Sub
 
@@ -221,7 +228,7 @@ Public Class fMain
     Private Sub work_BLScan_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles work_BLScan.RunWorkerCompleted
         BLScan_Busy = False
         btnStartBS.Text = "Start"
-        Dim stopped As Boolean = e.Error IsNot Nothing OrElse work_BLScan.CancellationPending
+        Dim stopped As Boolean = e.Error IsNot Nothing OrElse BLScanStopped
         lblstatus.Text = If(e.Error IsNot Nothing, "Scan failed: " & e.Error.Message, If(stopped, "Scan stopped: ", "Scan done: ") & e.Result & " transponders")
         BLScanStatus = If(stopped, BLScanStates.Stopped, BLScanStates.ScanDone)
     End Sub
@@ -242,7 +249,10 @@ Public Class fMain
         Select Case DblClickAction
             Case enum_DblClickAction.SA, enum_DblClickAction.SA_TSA
                 SA_TabFocus = If(DblClickAction = enum_DblClickAction.SA, enum_SA_TabFocus.Classic, enum_SA_TabFocus.TSA)
-                If Tune(tp) Then Menu_Click(SignalAnalyzerToolStripMenuItem, e)
+                If Tune(tp) Then
+                    Menu_Click(SignalAnalyzerToolStripMenuItem, e)
+                    fAnalyzer.TransponderLocked()
+                End If
             Case enum_DblClickAction.Internal
                 PlayInter("internal", tp, TuningEnabled.ON_)
             Case Else

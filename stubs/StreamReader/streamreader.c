@@ -1,6 +1,7 @@
 /* Stand-in for StreamReader.dll, the tuner driver bound in 001's mod_DLL.vb (no tuner exists here).
    It simulates one DVB-S/S2 satellite tuner receiving the transponders listed in a text file:
-   $EBS_TUNER_FILE, or transponders.txt beside this source. Calls take kHz and symbols/s. */
+   $EBS_TUNER_FILE, or transponders.txt beside this source. Calls take kHz and symbols/s.
+   An optional last field lists a multistream transponder's input streams, ISI:ts_file,... */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -14,14 +15,15 @@ typedef struct { /* SEARCH_RESULT in _lockSR.vb */
     unsigned PLS, CW, BitRate; int RFLevel; double SNR, BER, preBER;
 } SEARCH_RESULT;
 
-typedef struct { unsigned freq, sr, std, mod, fec; int pol, bits, fn, fd, level; double snr; char ts[600]; } TP;
+typedef struct { unsigned freq, sr, std, mod, fec; int pol, bits, fn, fd, level, nmis; double snr; char ts[600];
+    unsigned char isi[16]; char mis_ts[16][600]; } TP;
 typedef void (*TSCallBackPID)(unsigned char *buf, int len);
 typedef struct { pthread_t th; volatile int run; int pid; TSCallBackPID cb; } FILTER;
 
 #define MAXTP 64
 #define NFLT 8
 static TP tp[MAXTP];
-static int ntp, started, locked = -1;
+static int ntp, started, locked = -1, mis_sel = -1; /* mis_sel: the stream MISSel chose, -1 ts */
 static unsigned lock_if;
 static FILTER flt[NFLT];
 static pthread_mutex_t mx = PTHREAD_MUTEX_INITIALIZER;
@@ -31,7 +33,7 @@ static int modbits(int m) { return m == 1 || m == 5 ? 2 : m >= 2 && m <= 4 ? m +
 
 static int load(void) {
     const char *env = getenv("EBS_TUNER_FILE");
-    char path[600], line[1024], p[8], s[8], m[16], f[8], ts[400], *sl;
+    char path[600], line[1024], p[8], s[8], m[16], f[8], ts[400], ms[1024], *sl, *tok;
     snprintf(path, sizeof path, "%s", env ? env : __FILE__);
     if (!env) { sl = strrchr(path, '/'); strcpy(sl ? sl + 1 : path, "transponders.txt"); }
     FILE *in = fopen(path, "r");
@@ -42,7 +44,8 @@ static int load(void) {
     while (ntp < MAXTP && fgets(line, sizeof line, in)) {
         TP *t = &tp[ntp];
         double mhz, ks;
-        if (line[0] == '#' || sscanf(line, "%lf %7s %lf %7s %15s %7s %lf %d %399s", &mhz, p, &ks, s, m, f, &t->snr, &t->level, ts) != 9) continue;
+        ms[0] = 0;
+        if (line[0] == '#' || sscanf(line, "%lf %7s %lf %7s %15s %7s %lf %d %399s %1023s", &mhz, p, &ks, s, m, f, &t->snr, &t->level, ts, ms) < 9) continue;
         const char *pols = "HVLR", *q = strchr(pols, toupper(p[0]));
         t->freq = mhz * 1000 + 0.5; t->pol = q ? q - pols : 0; t->sr = ks * 1000 + 0.5;
         t->std = strcmp(s, "S2") ? 1 : 2;
@@ -52,6 +55,13 @@ static int load(void) {
         for (int i = 1; i < 14; i++) if (!strcmp(f, fecs[i])) t->fec = i;
         sscanf(f, "%d/%d", &t->fn, &t->fd);
         snprintf(t->ts, sizeof t->ts, "%.*s%s", ts[0] == '/' ? 0 : dl, path, ts);
+        t->nmis = 0;
+        for (tok = strtok(ms, ","); tok && t->nmis < 16; tok = strtok(NULL, ",")) {
+            int isi, k = 0;
+            if (sscanf(tok, "%d:%n", &isi, &k) < 1 || !k) continue;
+            t->isi[t->nmis] = isi;
+            snprintf(t->mis_ts[t->nmis++], sizeof t->ts, "%.*s%s", tok[k] == '/' ? 0 : dl, path, tok + k);
+        }
         ntp++;
     }
     fclose(in);
@@ -77,6 +87,7 @@ static void fill(SEARCH_RESULT *r, const TP *t, unsigned freq) {
     r->FEC = t->fec; r->RollOff = 1; r->Pilot = t->std == 2 ? 2 : 0; r->CW = t->sr * 1.35 / 1000;
     r->BitRate = (double)t->sr * t->bits * t->fn / t->fd * (t->std == 1 ? 188.0 / 204 : 1);
     r->RFLevel = t->level; r->SNR = t->snr;
+    r->MIS = t->nmis; memcpy(r->MIS_Array, t->isi, sizeof r->MIS_Array);
 }
 
 int GetDeviceName(int index, char *name, int size, int *type) {
@@ -102,20 +113,31 @@ int GetMAC(unsigned char *mac) {
     return started;
 }
 
-int MISSel(int on, int isi, int mask) { return started; }
+/* Switches the stream SetFilter feeds to the locked transponder's input stream isi; off: ts_file. */
+int MISSel(int on, int isi, int mask) {
+    int ok = started && !on;
+    pthread_mutex_lock(&mx);
+    mis_sel = -1;
+    for (int i = 0; started && on && locked >= 0 && i < tp[locked].nmis; i++)
+        if (tp[locked].isi[i] == isi) { mis_sel = i; ok = 1; }
+    pthread_mutex_unlock(&mx);
+    return ok;
+}
 int PLSSel(int mode, int code) { return started; }
 
-/* First transponder (lowest frequency) in freq..freq+range on the asked voltage; locks on it. */
+/* First transponder (lowest frequency) in freq..freq+range on the asked voltage; locks on it.
+   A search takes 0.2 s, as a tuner's does, so a running scan can be stopped. */
 int BLScanEx(unsigned freq, double range, unsigned pol, int lof1, int lof2, int lofsw, double minsr, unsigned std, SEARCH_RESULT *r) {
     int best = -1, lof = pick_lof(freq, pol, lof1, lof2, lofsw);
     unsigned ifk, bif = 0;
+    usleep(200000);
     pthread_mutex_lock(&mx);
     for (int i = 0; started && i < ntp; i++) {
         TP *t = &tp[i];
         if (t->freq >= freq && t->freq <= freq + range && t->sr >= minsr * 1000 && (!std || std == t->std)
             && reach(t, pol, lof, &ifk) && (best < 0 || t->freq < tp[best].freq)) { best = i; bif = ifk; }
     }
-    locked = best; lock_if = bif;
+    locked = best; lock_if = bif; mis_sel = -1;
     if (best >= 0) fill(r, &tp[best], tp[best].freq);
     pthread_mutex_unlock(&mx);
     return best >= 0;
@@ -131,7 +153,7 @@ int SetChannelExEx(unsigned freq, int sr, int pol, int fec, int lof1, int lof2, 
         if (abs((int)t->freq - (int)freq) <= 2000 && abs((int)t->sr - sr) <= (int)t->sr / 100 && (!fec || fec == (int)t->fec)
             && (!mod || modbits(mod) == t->bits) && reach(t, pol, lof, &ifk)) { hit = i; hif = ifk; }
     }
-    locked = hit; lock_if = hif;
+    locked = hit; lock_if = hif; mis_sel = -1;
     pthread_mutex_unlock(&mx);
     return hit >= 0;
 }
@@ -197,14 +219,14 @@ static void *feed(void *arg) {
     long n = 0, pos = 0;
     int cur = -2;
     double rate = 0;
-    char path[600];
+    char path[600], cur_path[600] = "";
     while (f->run) {
         pthread_mutex_lock(&mx);
         int l = locked;
-        if (l >= 0) strcpy(path, tp[l].ts);
+        if (l >= 0) strcpy(path, mis_sel >= 0 ? tp[l].mis_ts[mis_sel] : tp[l].ts);
         pthread_mutex_unlock(&mx);
-        if (l != cur) {
-            free(data); data = NULL; n = pos = 0; cur = l;
+        if (l != cur || (l >= 0 && strcmp(path, cur_path))) {
+            free(data); data = NULL; n = pos = 0; cur = l; strcpy(cur_path, path);
             if (l >= 0) data = read_all(path, &n);
             rate = ts_rate(data, n);
         }
@@ -244,7 +266,7 @@ int DelFilter(unsigned num) {
 int StopDVB(void) {
     for (unsigned i = 1; i <= NFLT; i++) DelFilter(i);
     pthread_mutex_lock(&mx);
-    started = 0; locked = -1;
+    started = 0; locked = -1; mis_sel = -1;
     pthread_mutex_unlock(&mx);
     return 1;
 }
