@@ -61,7 +61,9 @@ Public Class cls_DVBStream
 
 
             D("Recording:" & Record & ", Path: " & RecFile & ", keepFile: " & KeepFile & ", RecordMode: " & RecordMode)
-            RecordCloseFileFLAG = True
+            ' Only a stop arms the close; a start clears it, so a packet passing while the new
+            ' file is opened (RecordFLAG still Off) cannot close that file.
+            RecordCloseFileFLAG = Not Record
 
             If Record Then
                 RecPackets = 0
@@ -529,9 +531,9 @@ Public Class cls_DVBStream
                             WKCount = 0
                         End If
                     Else
-                        ' Every RecordFileFunc call sets RecordCloseFileFLAG. Once recording is
-                        ' off, the first packet that passes the filter closes the file, and
-                        ' clearing the flag keeps this from happening twice.
+                        ' Only a stop (RecordFileFunc with Record False) sets RecordCloseFileFLAG.
+                        ' Once recording is off, the first packet that passes the filter closes the
+                        ' file, and clearing the flag keeps this from happening twice.
                         If RecordCloseFileFLAG Then
                             Try
                                 RecordCloseFileFLAG = False

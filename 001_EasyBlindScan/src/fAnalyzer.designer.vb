@@ -1583,7 +1583,7 @@ Partial Class fAnalyzer
         '
         Me.Button4.Location = New System.Drawing.Point(307, 4)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(109, 21)
+        Me.Button4.Size = New System.Drawing.Size(109, 23)
         Me.Button4.TabIndex = 16
         Me.Button4.Text = "Read 8PSK!"
         Me.Button4.UseVisualStyleBackColor = True
@@ -1592,7 +1592,7 @@ Partial Class fAnalyzer
         '
         Me.Button3.Location = New System.Drawing.Point(192, 4)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(109, 21)
+        Me.Button3.Size = New System.Drawing.Size(109, 23)
         Me.Button3.TabIndex = 15
         Me.Button3.Text = "Dump!"
         Me.Button3.UseVisualStyleBackColor = True
@@ -1601,7 +1601,7 @@ Partial Class fAnalyzer
         '
         Me.Button2.Location = New System.Drawing.Point(77, 4)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(109, 21)
+        Me.Button2.Size = New System.Drawing.Size(109, 23)
         Me.Button2.TabIndex = 14
         Me.Button2.Text = "Read!"
         Me.Button2.UseVisualStyleBackColor = True
@@ -1610,7 +1610,7 @@ Partial Class fAnalyzer
         '
         Me.Button1.Location = New System.Drawing.Point(6, 4)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(65, 21)
+        Me.Button1.Size = New System.Drawing.Size(65, 23)
         Me.Button1.TabIndex = 13
         Me.Button1.Text = "Clear"
         Me.Button1.UseVisualStyleBackColor = True

@@ -370,6 +370,8 @@ Public Class fMain
     Private Sub RawDataHandlingToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles RawDataHandlingToolStripMenuItem.CheckedChanged
         SD.SETTINGS.RawHandlingTS = RawDataHandlingToolStripMenuItem.Checked
         IniConfig.SetKeyValue("TSA", "RAW", CStr(RawDataHandlingToolStripMenuItem.Checked))
+        ' The options' box follows, so both places show, and Options Save writes, the same state.
+        fOptions.chkRawDataHandlingTS.Checked = RawDataHandlingToolStripMenuItem.Checked
     End Sub
 
     ''' <summary>

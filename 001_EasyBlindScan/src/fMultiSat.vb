@@ -210,10 +210,12 @@ Public Class fMultiSat
                 Dim item As ListViewItem
                 item = CType(sender, ListView).GetItemAt(dragIndex, dropIndex) 'returns the item at the mouse point.
 
-                ' The clone is placed before the target row and the original is removed. A drop on
+                ' The dragged row itself, with all its cells, moves before the target row. A drop on
                 ' empty space leaves item as Nothing and ends in the catch.
-                lv.Items.Insert(item.Index, dragItem.Clone)
-                dragItem.Remove()
+                If item.Index <> dragItem.Index Then
+                    dragItem.Remove()
+                    lv.Items.Insert(item.Index, dragItem)
+                End If
             End If
 
         Catch ex As Exception
