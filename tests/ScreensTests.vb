@@ -83,6 +83,45 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
+    Public Sub MultiSat_DragAndDrop_MovesTheRowWithAllItsCells()
+        Global.EasyBlindScan.My.MyProject.Forms.fMain.Show()
+        Dim m As New fMultiSat
+        m.Show()
+        Dim names = m.lstProfiles.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(1).Text).ToList()
+        Dim target As Drawing.Rectangle = m.lstProfiles.Items(0).Bounds
+        Dim p As Drawing.Point = m.lstProfiles.PointToScreen(New Drawing.Point(target.X + 40, target.Y + target.Height \ 2))
+        Dim e As New DragEventArgs(New DataObject(m.lstProfiles.Items(1)), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move)
+        GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.lstProfiles, {e})
+        Dim rows = m.lstProfiles.Items.Cast(Of ListViewItem)().ToList()
+        Assert.Equal({names(1), names(0)}, rows.Select(Function(r) r.SubItems(1).Text))
+        ' Each row's cells are laid out in that row, so the moved row draws all of them.
+        Assert.All(rows, Sub(r) Assert.Equal(r.Bounds.Y, r.SubItems(5).Bounds.Y))
+        m.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RawDataHandling_TheMenuAndTheOptionsShowAndSaveTheSameState()
+        Dim dir As String = TempCopy(Path.Combine("Settings", "EBSpro.ini"), "StreamReader.ini")
+        IniConfig.Load(Path.Combine(dir, "EBSpro.ini"))
+        IniStreamReader.Load(Path.Combine(dir, "StreamReader.ini"))
+        Dim main As fMain = Global.EasyBlindScan.My.MyProject.Forms.fMain
+        Dim o As fOptions = Global.EasyBlindScan.My.MyProject.Forms.fOptions
+        o.Show()
+        o.btnCancel.PerformClick()
+        main.RawDataHandlingToolStripMenuItem.Checked = True
+        o.Show()
+        Assert.True(o.chkRawDataHandlingTS.Checked)
+        o.btnSave.PerformClick()
+        Assert.True(main.RawDataHandlingToolStripMenuItem.Checked)
+        Dim saved As New IniFile
+        saved.Load(Path.Combine(dir, "EBSpro.ini"))
+        Assert.Equal("True", saved.GetKeyValue("TSA", "RAW"))
+        main.RawDataHandlingToolStripMenuItem.Checked = False
+        Assert.False(o.chkRawDataHandlingTS.Checked)
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
     Public Sub DVBFilters_ListsTheFilteredPIDs_UntickingOneStopsItsFilter()
         TS.Filter.Reset(cls_PIDFiltering.enumReset.ALL)
         TS.Filter.Add_PID(256, "video")
