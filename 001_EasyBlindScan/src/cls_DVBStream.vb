@@ -503,7 +503,7 @@ Public Class cls_DVBStream
                             WriteStream(TSPacket, 188)
                         Catch ex As Exception
                             buffer_pos_tcp = 0
-                            D("VLC Direct Stream crash: " & ex.Message & " " & ex.StackTrace, DebugType.ShowError)
+                            D("VLC Direct Stream crash: " & ex.Message & " " & ex.StackTrace, DebugType.ShowError))
                         End Try
                     End If
 
@@ -732,7 +732,9 @@ Public Class cls_DVBStream
 
     Sub WriteUDP(ByVal Data() As Byte, ByVal len As Integer)
         Try
-            If UDPStreamFLAG AndAlso udpClient.Client.Connected Then
+            ' No Connected test: Mono clears it after a "connection refused" from a player that had
+            ' not bound its port yet, and the output must go on until it does.
+            If UDPStreamFLAG Then
                 udpClient.Send(Data, len)
             End If
         Catch ex As IOException
@@ -764,11 +766,11 @@ Public Class cls_DVBStream
         vlc_mp.Play()
     End Sub
 
-    Public vlc_ms As New MemoryStream()
+    Public vlc_ms As New LiveMemoryStream()
 
     ''' <summary>
-    ''' The first packet creates the player media over vlc_ms and starts playback. Later packets are
-    ''' only appended to the memory stream.
+    ''' The first packet starts playback of the player media (PlayInter's, over vlc_ms). Later
+    ''' packets are only appended to the memory stream.
     ''' </summary>
     Private Sub WriteStream(ByVal Data() As Byte, ByVal len As Integer)
         vlc_ms.Write(Data, 0, len)
@@ -776,7 +778,6 @@ Public Class cls_DVBStream
         If stream_playing = False Then
             D("New stream")
             stream_playing = True
-            vlc_media = New LibVLCSharp.Shared.Media(vlc, New LibVLCSharp.Shared.StreamMediaInput(vlc_ms))
             vlc_mp.Play()
 
             vlc_mp.Play()
@@ -819,4 +820,73 @@ Public Class cls_DVBStream
         Return str
     End Function
 
+End Class
+
+''' <summary>
+''' vlc_ms: WriteStream appends the packets, and the internal player (libvlc) reads them from its
+''' own position in the order written. A read waits for more packets instead of ending; only when
+''' none come for 3 s does it end the stream (returns 0), so a stop is never held up for long. It
+''' has no length and no seeking, so libvlc takes it as a live stream.
+''' </summary>
+Public Class LiveMemoryStream
+    Inherits Stream
+
+    Private ReadOnly data As New MemoryStream()
+    Private readPos As Long
+
+    Public Overrides ReadOnly Property CanRead As Boolean = True
+    Public Overrides ReadOnly Property CanSeek As Boolean = False
+    Public Overrides ReadOnly Property CanWrite As Boolean = True
+
+    Public Overrides ReadOnly Property Length As Long
+        Get
+            Throw New NotSupportedException()
+        End Get
+    End Property
+
+    Public Overrides Property Position As Long
+        Get
+            Throw New NotSupportedException()
+        End Get
+        Set(value As Long)
+            Throw New NotSupportedException()
+        End Set
+    End Property
+
+    Public Overrides Sub Flush()
+    End Sub
+
+    Public Overrides Function Seek(offset As Long, origin As SeekOrigin) As Long
+        Throw New NotSupportedException()
+    End Function
+
+    Public Overrides Sub SetLength(value As Long)
+        Throw New NotSupportedException()
+    End Sub
+
+    Public Overrides Sub Write(buffer() As Byte, offset As Integer, count As Integer)
+        SyncLock data
+            data.Write(buffer, offset, count)
+            Threading.Monitor.PulseAll(data)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' data.Position is where the next write goes. Once all is read, both start again at 0.
+    ''' </summary>
+    Public Overrides Function Read(buffer() As Byte, offset As Integer, count As Integer) As Integer
+        SyncLock data
+            Do While readPos = data.Position
+                If Not Threading.Monitor.Wait(data, 3000) Then Return 0
+            Loop
+            Dim n As Integer = CInt(Math.Min(count, data.Position - readPos))
+            Array.Copy(data.GetBuffer(), readPos, buffer, offset, n)
+            readPos += n
+            If readPos = data.Position Then
+                readPos = 0
+                data.Position = 0
+            End If
+            Return n
+        End SyncLock
+    End Function
 End Class

@@ -10,7 +10,7 @@ Public Class fAV
     Private Sub fAV_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Returns the video output to the analyzer panel.
         vlc_mp.Hwnd = fAnalyzer.pnlVideo.Handle
-        If Environment.OSVersion.Platform = PlatformID.Unix Then vlc_mp.XWindow = CUInt(fAnalyzer.pnlVideo.Handle.ToInt64)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then vlc_mp.XWindow = CUInt(fAnalyzer.pnlOverVideo.Handle.ToInt64)
         vlc_mp.Stop()
         vlc_mp.Play(vlc_media)
     End Sub

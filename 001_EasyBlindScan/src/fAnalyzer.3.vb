@@ -344,10 +344,11 @@ Partial Public Class fAnalyzer
     End Sub
 
     ''' <summary>
-    ''' Hwnd is rebound to the panel's current handle before vlc_media is played again.
+    ''' The output (XWindow of the panel's overlay on Unix, as SetupInternalVLC, else Hwnd) is
+    ''' rebound to the panel's current handle before vlc_media is played again.
     ''' </summary>
     Private Sub ReloadToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReloadToolStripMenuItem.Click
-        vlc_mp.Hwnd = pnlVideo.Handle
+        If Environment.OSVersion.Platform = PlatformID.Unix Then vlc_mp.XWindow = CUInt(pnlOverVideo.Handle.ToInt64) Else vlc_mp.Hwnd = pnlVideo.Handle
         D("VLC HWND: " & vlc_mp.Hwnd.ToInt64, DebugType.ShowDate, 0)
 
         vlc_mp.Play(vlc_media)

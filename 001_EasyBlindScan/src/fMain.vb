@@ -298,27 +298,36 @@ Public Class fMain
     End Sub
 
     ''' <summary>
-    ''' Creates the internal player once, showing on the Signal Analyzer's video panel.
+    ''' Creates the internal player once, showing on the Signal Analyzer's video panel. On Unix
+    ''' libvlc draws into the X window it is given, under any child window, so it gets the overlay
+    ''' that fills the panel (pnlOverVideo) there.
     ''' </summary>
     Public Sub SetupInternalVLC()
         If vlc IsNot Nothing Then Exit Sub
         LibVLCSharp.Shared.Core.Initialize()
         vlc = New LibVLCSharp.Shared.LibVLC()
         vlc_mp = New LibVLCSharp.Shared.MediaPlayer(vlc)
-        If Environment.OSVersion.Platform = PlatformID.Unix Then vlc_mp.XWindow = CUInt(fAnalyzer.pnlVideo.Handle.ToInt64) Else vlc_mp.Hwnd = fAnalyzer.pnlVideo.Handle
+        If Environment.OSVersion.Platform = PlatformID.Unix Then vlc_mp.XWindow = CUInt(fAnalyzer.pnlOverVideo.Handle.ToInt64) Else vlc_mp.Hwnd = fAnalyzer.pnlVideo.Handle
     End Sub
 
     ''' <summary>
     ''' Plays tp (tuned first with ON_) in the internal player, fed from the stream's memory
     ''' stream, or in player "Player 1" to "Player 5" as the options set it up: started with its
-    ''' arguments filled by GetVars, after the network or file output it reads from.
+    ''' arguments filled by GetVars, after the network or file output it reads from. While CW/BISS
+    ''' management is checked, tp's key stored through fKeys goes to GetVars, whose key options
+    ''' the internal player's media takes too.
     ''' </summary>
     Public Sub PlayInter(player As String, tp As SEARCH_RESULT_PLUS, t As TuningEnabled)
         If t = TuningEnabled.ON_ AndAlso Not Tune(tp) Then Exit Sub
+        Dim key As String = "", id As String = tp.SatID & "|" & tp.Freq & "|" & Pol(tp.Pol).Substring(0, 1)
+        If CWBISSManagementToolStripMenuItem.Checked AndAlso (SD.MISC.Keys Is Nothing OrElse Not SD.MISC.Keys.TryGetValue(id, key)) Then key = IniConfig.GetKeyValue("Keys", id, "")
         If player = "internal" Then
             SetupInternalVLC()
             vlc_memorystream = TS.vlc_ms
             vlc_media = New LibVLCSharp.Shared.Media(vlc, New LibVLCSharp.Shared.StreamMediaInput(vlc_memorystream))
+            For Each opt As String In GetVars("", tp, key).Split({" --"}, StringSplitOptions.RemoveEmptyEntries)
+                vlc_media.AddOption(":" & opt)
+            Next
             vlc_mp.Media = vlc_media
             TS.stream_playing = False
             TS.DirectStreamFLAG = True
@@ -338,7 +347,7 @@ Public Class fMain
         End If
         If IniConfig.GetKeyValue(player, "FileStream", 0) = "1" Then TS.RecordFileFunc(True, IniConfig.GetKeyValue(player, "FilePath", SD.PATH.WorkDir & "EBSpro.ts"))
         If IniConfig.GetKeyValue(player, "CloseApp", 1) = "1" Then EXEisRunning(IO.Path.GetFileName(exe), True)
-        Process.Start(exe, GetVars(IniConfig.GetKeyValue(player, "Arg", ""), tp))
+        Process.Start(exe, GetVars(IniConfig.GetKeyValue(player, "Arg", ""), tp, key))
         lblstatus.Text = player & ": " & IniConfig.GetKeyValue(player, "Name", exe)
     End Sub
 

@@ -932,16 +932,20 @@ L0:
 
     ''' <summary>
     ''' Only ".exe" in lower case is removed, and names must match exactly. When cerrar is True,
-    ''' every matching process is killed, and an exception from Kill reaches the caller.
+    ''' every matching process is killed, and an exception from Kill reaches the caller. A process
+    ''' that has exited while the list is walked is skipped.
     ''' </summary>
     Function EXEisRunning(ByVal ProcName As String, Optional ByVal cerrar As Boolean = False) As Boolean
         Dim isRunning As Boolean = False
         For Each clsProcess As Process In Process.GetProcesses()
             If Not clsProcess Is Nothing Then
-                If clsProcess.ProcessName = Replace(ProcName, ".exe", "") Then
-                    If cerrar = True Then clsProcess.Kill()
-                    isRunning = True
-                End If
+                Try
+                    If clsProcess.ProcessName = Replace(ProcName, ".exe", "") Then
+                        If cerrar = True Then clsProcess.Kill()
+                        isRunning = True
+                    End If
+                Catch ex As InvalidOperationException
+                End Try
             End If
         Next
         EXEisRunning = isRunning
