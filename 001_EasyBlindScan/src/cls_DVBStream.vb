@@ -503,7 +503,7 @@ Public Class cls_DVBStream
                             WriteStream(TSPacket, 188)
                         Catch ex As Exception
                             buffer_pos_tcp = 0
-                            D("VLC Direct Stream crash: " & ex.Message & " " & ex.StackTrace, DebugType.ShowError))
+                            D("VLC Direct Stream crash: " & ex.Message & " " & ex.StackTrace, DebugType.ShowError)
                         End Try
                     End If
 
