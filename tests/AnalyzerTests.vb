@@ -129,4 +129,28 @@ Public Class AnalyzerTests
         Assert.Equal(&H47, rec(0))
     End Sub
 
+    <Fact>
+    Public Sub InternalPlayerStream_ReadsThePacketsInWrittenOrder_AndWaitsForMore()
+        TS.DirectStreamFLAG = True : TS.stream_playing = True
+        Dim pk(187) As Byte, got(187) As Byte
+        pk(0) = &H47
+        Try
+            For i As Byte = 1 To 3
+                pk(4) = i : TS.WriteData(pk, 188)
+            Next
+            For i As Byte = 1 To 3
+                Assert.Equal(188, TS.vlc_ms.Read(got, 0, 188))
+                Assert.Equal(i, got(4))
+            Next
+            Dim later As Threading.Tasks.Task(Of Integer) = Threading.Tasks.Task.Run(Function() TS.vlc_ms.Read(got, 0, 188))
+            Threading.Thread.Sleep(300)
+            Assert.False(later.IsCompleted)
+            pk(4) = 4 : TS.WriteData(pk, 188)
+            Assert.Equal(188, later.Result)
+            Assert.Equal(4, got(4))
+        Finally
+            TS.DirectStreamFLAG = False
+        End Try
+    End Sub
+
 End Class

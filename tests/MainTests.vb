@@ -66,4 +66,38 @@ Public Class MainTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PlayInter_HandsThePlayerTheTransponderStoredKey_WhileCWBISSManagementIsChecked()
+        Dim args As String = Path.Combine(Path.GetTempPath(), "ebs_args_" & Guid.NewGuid().ToString("N"))
+        Using f As fMain = Started()
+            IniConfig.SetKeyValue("Player 1", "Path", "/bin/sh")
+            IniConfig.SetKeyValue("Player 1", "Arg", "-c ""echo $@ > " & args & """ player")
+            IniConfig.SetKeyValue("Player 1", "CloseApp", "0")
+            IniConfig.SetKeyValue("Keys", "0192|11479000|H", "1122334455667788")
+            Try
+                f.CWBISSManagementToolStripMenuItem.Checked = True
+                f.PlayInter("Player 1", New SEARCH_RESULT_PLUS With {.SatID = "0192", .Freq = 11479000, .Pol = POLARIZATION.POL_H}, fMain.TuningEnabled.OFF_)
+                WaitFor(Function() File.Exists(args) AndAlso New FileInfo(args).Length > 0)
+                Assert.Equal("--ts-csa-ck=1122334455667788 --ts-csa2-ck=1122334455667788", File.ReadAllText(args).Trim())
+            Finally
+                IniConfig.RemoveSection("Player 1")
+                IniConfig.RemoveSection("Keys")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EXEisRunning_SkipsProcessesThatExitWhileTheListIsWalked()
+        ' sh starts one short process after another, so some end between listing and reading.
+        Using churn As Process = Process.Start("/bin/sh", "-c ""while :; do /bin/true; done""")
+            Try
+                For i As Integer = 1 To 20
+                    Assert.False(EXEisRunning("ebs_no_such_player"))
+                Next
+            Finally
+                churn.Kill()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -78,4 +78,30 @@ Public Class TunerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UDPStreamFunc_KeepsSendingUntilThePlayerBindsItsPort()
+        OpenTuner()
+        Dim t As New SetChannelParams With {.SetFreq = 12604000, .SetPol = POLARIZATION.POL_H, .SetSR = 22000000}
+        Assert.Equal(enumTunerResult.OK, SetChannelFunc(t))
+        Dim port As Integer
+        Using free As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, 0))
+            port = CType(free.Client.LocalEndPoint, Net.IPEndPoint).Port
+        End Using
+        TS.UDPStreamFunc(True, port, 188 * 8)
+        Try
+            ' Nothing listens yet: the first datagrams are refused.
+            Threading.Thread.Sleep(1000)
+            Using player As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, port))
+                player.Client.ReceiveTimeout = 3000
+                Dim from As Net.IPEndPoint = Nothing
+                Dim d() As Byte = player.Receive(from)
+                Assert.Equal(188 * 8, d.Length)
+                Assert.Equal(&H47, d(0))
+            End Using
+        Finally
+            TS.UDPStreamFunc(False, port, 188 * 8)
+            Assert.True(TS.StartStream(False))
+        End Try
+    End Sub
+
 End Class
