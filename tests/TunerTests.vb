@@ -87,6 +87,7 @@ Public Class TunerTests
         Using free As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, 0))
             port = CType(free.Client.LocalEndPoint, Net.IPEndPoint).Port
         End Using
+        Assert.True(TS.StartStream(True))
         TS.UDPStreamFunc(True, port, 188 * 8)
         Try
             ' Nothing listens yet: the first datagrams are refused.
@@ -100,7 +101,7 @@ Public Class TunerTests
             End Using
         Finally
             TS.UDPStreamFunc(False, port, 188 * 8)
-            Assert.True(TS.StartStream(False))
+            TS.StartStream(False)
         End Try
     End Sub
 

@@ -7,6 +7,8 @@
 #include <ctype.h>
 #include <pthread.h>
 #include <unistd.h>
+#include <time.h>
+#include <errno.h>
 
 typedef struct { /* SEARCH_RESULT in _lockSR.vb */
     int Lock; unsigned Freq; int Pol; unsigned SR, StdType, ModType, FEC, Inversion, RollOff, Pilot,
@@ -215,7 +217,9 @@ static void *feed(void *arg) {
             if (f->pid == 8192 || (((p[1] & 0x1f) << 8) | p[2]) == f->pid) memcpy(out + 188 * k++, p, 188);
         }
         if (k && f->run) f->cb(out, k * 188);
-        usleep(20000);
+        /* The whole 20 ms even when a signal (Mono's garbage collector stops threads with them) cuts the sleep short. */
+        struct timespec left = {0, 20000000};
+        while (nanosleep(&left, &left) && errno == EINTR) {}
     }
     free(data);
     return NULL;
