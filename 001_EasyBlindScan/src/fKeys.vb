@@ -11,10 +11,17 @@ Public Class fKeys
 
     Private Sub fKeys_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Or txtKey.Text <> "" Then Exit Sub
-        Dim key As String = ""
-        If SD.MISC.Keys Is Nothing OrElse Not SD.MISC.Keys.TryGetValue(id_cache, key) Then key = IniConfig.GetKeyValue("Keys", id_cache, "")
-        txtKey.Text = key
+        txtKey.Text = StoredKey(id_cache)
     End Sub
+
+    ''' <summary>
+    ''' The key stored for id, from SD.MISC.Keys or else the configuration's [Keys]; "" when none.
+    ''' </summary>
+    Public Shared Function StoredKey(id As String) As String
+        Dim key As String = ""
+        If SD.MISC.Keys Is Nothing OrElse Not SD.MISC.Keys.TryGetValue(id, key) Then key = IniConfig.GetKeyValue("Keys", id, "")
+        Return key
+    End Function
 
     Private Sub chkEnableKeys_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableKeys.CheckedChanged
         pAddKeys.Enabled = chkEnableKeys.Checked

@@ -338,7 +338,7 @@ Public Class fMain
     Public Sub PlayInter(player As String, tp As SEARCH_RESULT_PLUS, t As TuningEnabled)
         If t = TuningEnabled.ON_ AndAlso Not Tune(tp) Then Exit Sub
         Dim key As String = "", id As String = tp.SatID & "|" & tp.Freq & "|" & Pol(tp.Pol).Substring(0, 1)
-        If CWBISSManagementToolStripMenuItem.Checked AndAlso (SD.MISC.Keys Is Nothing OrElse Not SD.MISC.Keys.TryGetValue(id, key)) Then key = IniConfig.GetKeyValue("Keys", id, "")
+        If CWBISSManagementToolStripMenuItem.Checked Then key = fKeys.StoredKey(id)
         If player = "internal" Then
             SetupInternalVLC()
             vlc_memorystream = TS.vlc_ms
