@@ -62,7 +62,7 @@ static int load(void) {
             int isi, k = 0;
             if (sscanf(tok, "%d:%n", &isi, &k) < 1 || !k) continue;
             t->isi[t->nmis] = isi;
-            snprintf(t->mis_ts[t->nmis++], sizeof t->ts, "%.*s%s", tok[k] == '/' ? 0 : dl, path, tok + k);
+            snprintf(t->mis_ts[t->nmis++], sizeof t->mis_ts[0], "%.*s%s", tok[k] == '/' ? 0 : dl, path, tok + k);
         }
         ntp++;
     }
