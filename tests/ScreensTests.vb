@@ -22,6 +22,7 @@ Public Class ScreensTests
         Dim dir As String = TempCopy(Path.Combine("Settings", "EBSpro.ini"), "StreamReader.ini")
         IniConfig.Load(Path.Combine(dir, "EBSpro.ini"))
         IniStreamReader.Load(Path.Combine(dir, "StreamReader.ini"))
+        SD.PATH.Software = Here
         Dim f As New fOptions
         f.Show()
         Assert.Equal(4D, f.nBSMinCW.Value)
@@ -31,6 +32,8 @@ Public Class ScreensTests
         f.chkScanNIT.Checked = False
         f.txtCopyPattern.Text = "{freq}" & vbCrLf & "{pol}"
         f.chkFastTune.Checked = True
+        f.cCountryList.Text = "Germany"
+        f.cCityList.Text = "Munich"
         f.btnSave.PerformClick()
         Assert.False(f.Visible)
         Assert.False(mod_VARS.TSA.TSA_set_table_flags.NIT)
@@ -40,6 +43,7 @@ Public Class ScreensTests
         saved.Load(Path.Combine(dir, "EBSpro.ini"))
         Assert.Equal("7", saved.GetKeyValue("BlindScan", "MinCW"))
         Assert.Equal("{freq}{crlf}{pol}", saved.GetKeyValue("General", "CopyPattern"))
+        Assert.Equal({"Germany", "Munich", "48.14", "11.58"}, {"Country", "City", "Lat", "Long"}.Select(Function(k) saved.GetKeyValue("USALS", k)))
         Dim text As String = File.ReadAllText(Path.Combine(dir, "EBSpro.ini"))
 
         Dim g As New fOptions
@@ -48,6 +52,7 @@ Public Class ScreensTests
         Assert.False(g.chkScanNIT.Checked)
         Assert.True(g.chkFastTune.Checked)
         Assert.Equal("{freq}" & vbCrLf & "{pol}", g.txtCopyPattern.Text)
+        Assert.Equal({"Germany", "Munich", "48.14"}, {g.cCountryList.Text, g.cCityList.Text, g.nLat.Value.ToString(Globalization.CultureInfo.InvariantCulture)})
         g.nBSMinCW.Value = 9
         g.btnCancel.PerformClick()
         Assert.False(g.Visible)

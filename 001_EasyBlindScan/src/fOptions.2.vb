@@ -7,12 +7,12 @@ Partial Public Class fOptions
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         SaveDeviceConfig()
 
+        SD.USALS.Country = cCountryList.Text
+        SD.USALS.City = cCityList.Text
         SaveOptions()
 
         SD.USALS.Longitude = nLong.Value
         SD.USALS.Latitude = nLat.Value
-        SD.USALS.Country = cCountryList.Text
-        SD.USALS.City = cCityList.Text
 
         ' Applies the colour scheme whose index SaveOptions has just written.
         fMain.RFScheme(CType(cRFColorScheme.SelectedIndex, fMain.RFSchemeEnum))
