@@ -83,6 +83,14 @@ Public Class TsaTests
         Assert.False(dvb_PAT(pk))
         Assert.False(dvb_PAT(Packets(0, PmtSec(1, &H101, Es(2, &H101)))(0)))
         Assert.Equal(-1, dvb_PMT(Packets(&H100, PatSec())(0), 0, 0))
+
+        ' A table longer than one packet fails; the next one still lists its streams from the first
+        ' slot, with a descriptor area of five bytes (maximum bitrate C0 01 F4) read.
+        Dim longPmt = PmtSec(1, &H101, Enumerable.Range(0, 40).Select(Function(i) Es(2, &H101 + i)).ToArray())
+        Assert.Equal(-1, dvb_PMT(Packets(&H100, longPmt)(0), 0, 0))
+        Dim rate As Byte() = {2, &HE1, 1, &HF0, 5, 14, 3, &HC0, 1, &HF4}
+        Assert.Equal(1, dvb_PMT(Packets(&H100, PmtSec(1, &H101, rate))(0), 0, 0))
+        Assert.Equal({"257:25000"}, GetPMT.Last().PES.Select(Function(x) x.ES_PID & ":" & x.descriptors.max_bitrate))
     End Sub
 
     <Fact>

@@ -105,4 +105,20 @@ Public Class TunerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Positioner_GotoXEncodesDegreesAndSixteenths_UsalsFollowsTheSatelliteAndSite()
+        Dim cmd(4) As Byte
+        Dim hex = Function() BitConverter.ToString(cmd)
+        gotox_usals(10.75, cmd, False) : Assert.Equal("E0-31-6E-E0-AD", hex())
+        gotox_usals_obvitro(10.75, cmd, False) : Assert.Equal("E0-31-6E-E0-AD", hex())
+        gotox_usals_torbevan(-10.5, cmd, False) : Assert.Equal("E0-31-6E-00-A8", hex())
+        gotox_usals_torbevan(30, cmd, False) : Assert.Equal("E0-31-6E-E1-E0", hex())
+
+        ' 19.2E seen from 48.14N 11.58E: 8.47 degrees east, 8 * 16 + 6 (tenths 4)
+        Assert.True(GetUSALSCmd(cmd, 0, True, 19.2, 48.14, 11.58)) : Assert.Equal("E0-31-6E-D0-86", hex())
+        Assert.False(GetUSALSCmd(cmd, 0, True, 19.2, 95, 11.58))
+        Dim conv As New cls_StringConverts
+        Assert.Equal("Año 19.2E", conv.BinaryToText(conv.TextToBinary("Año 19.2E")))
+    End Sub
+
 End Class

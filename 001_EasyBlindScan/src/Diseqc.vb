@@ -117,7 +117,7 @@ Public Module diseqc
         result(0) = &HE0            '/* framing byte: Command from Master to all Slaves, no reply required */
         result(1) = &H31            '/* address byte: Positioner - Any Type */
         result(2) = &H6E            '/* command byte: Drive Motor - East/West switch */
-        Dim temp As Integer = CInt(angle)
+        Dim temp As Integer = Fix(angle)
         Dim anglef As Integer = 0
         anglef = CInt(((System.Math.Abs(angle - temp) * 16.0) + 0.9))
         Dim frx As Decimal = 0
@@ -138,12 +138,12 @@ Public Module diseqc
 
         End If
         temp = Math.Abs(temp)
-        Dim sHours As String = oStringConverts.DecToBin(temp / 16)
+        Dim sHours As String = oStringConverts.DecToBin(temp \ 16)
         sHours = Right("00000000" & sHours, 4)
         Dim xHoras As Long = oStringConverts.BinToDec(sHours)
 
 
-        result(3) = oStringConverts.BinToDec((FuncOR(sFraction, sHours)))
+        result(3) = result(3) Or oStringConverts.BinToDec(sHours)
 
         '* motor control data byte */
 
@@ -152,7 +152,7 @@ Public Module diseqc
         siMinutos = Right("00000000" & siMinutos, 4)
         Dim Siminu As Integer = oStringConverts.BinToDec(siMinutos)
 
-        Dim siHorasFix As String = Siminu.ToString & "0000"
+        Dim siHorasFix As String = siMinutos & "0000"
         Dim XiHoras As Integer = oStringConverts.BinToDec(FuncOR(siHorasFix, sFraction))
         result(4) = XiHoras
         cmd = result
@@ -184,9 +184,9 @@ Public Module diseqc
         command1 = 49 '0x31;
         command2 = 110 '0x6E;
 
-        ' Int rounds toward negative infinity, so for a negative angle A lies below the angle and
-        ' the fraction is measured upward from it.
-        A = Int(angle)
+        ' Fix truncates toward zero, so for a negative angle the fraction is measured from the
+        ' whole degrees toward the angle, as for a positive one.
+        A = Fix(angle)
         X = Int(((Math.Abs(angle - A) * 16) + 0.9))
 
 
@@ -205,10 +205,10 @@ Public Module diseqc
 
         End If
         A = Math.Abs(A)
-        ' And binds tighter than Or, so only the low nibble of A / 16 is merged into the direction
+        ' And binds tighter than Or, so only the low nibble of A \ 16 is merged into the direction
         ' nibble.
-        command3 = CByte(command3 Or (CByte(A / 16)) And &HF)
-        A = (Math.Abs(A - Math.Abs(A / 16)) + 0.9)
+        command3 = CByte(command3 Or (A \ 16) And &HF)
+        A = A Mod 16
 
 
         command4 = CByte(((CByte(A) And &HF) * 16) Or X)
@@ -246,9 +246,8 @@ Public Module diseqc
             command1 = 49 '0x31;
             command2 = 110 '0x6E;
 
-            ' Assigning a Double to an Integer rounds to the nearest whole number, with halves
-            ' going to the even side, rather than truncating.
-            A = angle
+            ' Fix truncates toward zero, so the fraction is measured from the whole degrees.
+            A = Fix(angle)
             DebugLog.SetDebugLog("Int1: " & A, DebugLog.LogLevel.Info)
             X = (Math.Round((Math.Abs(angle - A) * 16.0) + 0.9)) And &HF
             DebugLog.SetDebugLog("Fraction: " & X, DebugLog.LogLevel.Info)
@@ -269,9 +268,9 @@ Public Module diseqc
             A = Math.Abs(A)
             DebugLog.SetDebugLog("Int1 abs: " & A, DebugLog.LogLevel.Info)
 
-            ' For 10.25, A is 10 and X is Round(4.9) = 5, so this byte becomes &HE1 and command4
-            ' becomes &HA5, giving E0 31 6E E1 A5.
-            command3 = CByte(command3 Or ((Math.Round((CDbl(A) / 16.0))) And &HF))
+            ' For 10.25, A is 10 and X is Round(4.9) = 5, so this byte stays &HE0 and command4
+            ' becomes &HA5, giving E0 31 6E E0 A5.
+            command3 = CByte(command3 Or ((A \ 16) And &HF))
             A = CInt(A Mod 16)
             command4 = CByte(((CByte(A) And &HF) * 16) Or X)
 
@@ -306,6 +305,8 @@ Public Module diseqc
 
         If Not bUseUsals Then
             angle_rot = dVal
+        ElseIf calc_usals(angle_rot, satpos, latt, longtt) <> 0 Then
+            Return False
         End If
         Debug.Print("PositionerAngle:" & PositionerAngle)
         Debug.Print("dVal:" & dVal)

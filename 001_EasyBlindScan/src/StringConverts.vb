@@ -30,7 +30,7 @@ Public Class StringConverts
         For j = 0 To bArray.Length - 1
             bArray(j) = Convert.ToByte(new_text.Substring(j * 8, 8), 2)
         Next
-        Return System.Text.Encoding.ASCII.GetString(bArray)
+        Return System.Text.Encoding.Unicode.GetString(bArray)
     End Function
 
     Function HexToDec(ByVal HexStr As String) As Double

@@ -28,7 +28,7 @@ Public Class cls_StringConverts
         For I = 0 To Bytes.Length - 1
             Bytes(I) = Convert.ToByte(Raw.Substring(I * 8, 8), 2)
         Next
-        Return System.Text.Encoding.ASCII.GetString(Bytes)
+        Return System.Text.Encoding.Unicode.GetString(Bytes)
     End Function
 
     ''' <summary>

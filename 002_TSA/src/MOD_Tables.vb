@@ -205,12 +205,12 @@ Public Module MOD_Tables
     Public Function LNG_FUNCTION(ByVal i As String) As String
         Dim Path As String = "res\LNG_ISO639.txt"
         If File.Exists(Path) Then
-            Dim Reader As StreamReader
-            Reader = New StreamReader(Path)
+            Using Reader As New StreamReader(Path)
             While Reader.Peek <> -1
                 Dim Data() As String = Split(Reader.ReadLine, vbTab)
                 If Data(0) = i Then Return Data(1)
             End While
+            End Using
             Return i
         End If
         Return "-error-"
@@ -303,8 +303,7 @@ Public Module MOD_Tables
     Public Function CAS_System(ByVal i As Integer) As String
         Dim Path As String = "res\CA_providers.txt"
         If File.Exists(Path) Then
-            Dim Reader As StreamReader
-            Reader = New StreamReader(Path)
+            Using Reader As New StreamReader(Path)
             While Reader.Peek <> -1
                 Dim Data() As String = Split(Reader.ReadLine, vbTab)
                 ' Substring(2, 4) skips a two-character prefix and reads the next four characters
@@ -315,6 +314,7 @@ Public Module MOD_Tables
                 Dim Finit As Integer = Convert.ToInt32(Data(1).Substring(2, 4), 16)
                 If i >= Init And i <= Finit Then Return Data(2)
             End While
+            End Using
             Return "<no found>"
         Else
             D("File Does Not Exist: " & Path)

@@ -119,7 +119,7 @@ Public Module mPMT
                 If GetPMT(PMT_cnt).PES(ES_cnt).ES_info_length > 0 Then
                     RC = 0
                     Dim desc_x As Integer = 5
-                    Do While desc_x < GetPMT(PMT_cnt).PES(ES_cnt).ES_info_length
+                    Do While desc_x < 5 + GetPMT(PMT_cnt).PES(ES_cnt).ES_info_length
                         RC = Descriptors(X_base + desc_x, Data)
                         ' Each descriptor is a tag byte, a length byte and that many bytes, so the
                         ' offset moves on by RC + 2. A length of 0 or 255 stops the walk.
@@ -160,6 +160,7 @@ Public Module mPMT
 
         Catch ex As Exception
             D("PMT: " & ex.StackTrace)
+            ES_cnt = 0
             Return -1
         End Try
 

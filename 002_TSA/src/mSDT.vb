@@ -111,7 +111,7 @@ Public Module mSDT
                     Dim desc_x As Integer = 5
 
                     '*** adaptado para leitura correta do descriptor_tag mas descriptor_length onde somando este campo
-                    Do While desc_x < GetSDT.services(GetSDT.sdt_cnt).descriptors_loop_length
+                    Do While desc_x < 5 + GetSDT.services(GetSDT.sdt_cnt).descriptors_loop_length
                         RC = Descriptors(X + desc_x, Data)
                         ' Each descriptor takes a tag byte, a length byte and that many bytes,
                         ' hence RC + 2. A length of 0 or 255 ends the walk.
