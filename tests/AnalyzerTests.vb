@@ -91,6 +91,8 @@ Public Class AnalyzerTests
         Assert.Equal("No carrier found.", f.lblLockTime.Text)
         WaitFor(Function() f.pBarPresent.Value = 0)
         Assert.Equal({0.0, 0.0, 0.0}, {f.pBarSNR.Value, f.pBarLevel.Value, f.pBarPreBER.Value})
+        ' DVB-S2 16APSK 2/3 needs 8.97 dB (EN 302 307), above 8PSK 3/4's 7.91.
+        Assert.Equal("Very Poor", GetSNRMarginString(Margin(10, STD_TYPE.STD_DVBS2, MOD_TYPE.MOD_16APSK, VITERBIRATE_TYPE.VR_2_3, FRAME_TYPE.LONG_FRAME), True))
     End Sub
 
     <Fact>

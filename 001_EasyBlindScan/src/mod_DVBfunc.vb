@@ -137,7 +137,7 @@ Public Module mod_DVBfunc
                 End Select
             Case MOD_TYPE.MOD_16APSK
                 Select Case Fec
-                    Case VITERBIRATE_TYPE.VR_2_3 : Return 6.97
+                    Case VITERBIRATE_TYPE.VR_2_3 : Return 8.97
                     Case VITERBIRATE_TYPE.VR_3_4 : Return 10.21
                     Case VITERBIRATE_TYPE.VR_4_5 : Return 11.03
                     Case VITERBIRATE_TYPE.VR_5_6 : Return 11.61
