@@ -46,6 +46,15 @@ Public Class MainTests
             Assert.True(BD_LoadReportsList(SD.PROFILE.ProfileID, "0192", scans, True))
             Assert.True(BD_LoadTransponders(TableName, SD.PROFILE.ProfileID, "0192", CLng(scans.Last.Value), saved, n))
             Assert.Equal(listed.OrderBy(Function(x) x), saved.Select(Function(s) s.Freq).OrderBy(Function(x) x))
+            ' A scan whose array holds an item without frequency is still listed by BD_LoadReportsList2.
+            Dim sat As String = "T" & GetTimestampUtc()
+            Assert.True(BD_Save(TableName, SD.PROFILE.ProfileID, sat, GetTimestampUtc(), 0, {saved(0), New SEARCH_RESULT_PLUS}))
+            Assert.True(BD_LoadReportsList2(SD.PROFILE.ProfileID, sat, scans, True))
+            Assert.Single(scans)
+            ' BD_FindColumn answers for the table asked, not the one it read first.
+            Assert.True(BD_Execute("CREATE TABLE IF NOT EXISTS OtherCols (a INTEGER)"))
+            Assert.True(BD_FindColumn("freq", TableName))
+            Assert.False(BD_FindColumn("freq", "OtherCols"))
         End Using
     End Sub
 

@@ -20,8 +20,8 @@ Module mod_DB_INI
     ''' </summary>
     Public Cmd As SQLiteCommand = Conn.CreateCommand
     ''' <summary>
-    ''' Filled by the first BD_FindColumn call and never cleared here. Later calls answer from that
-    ''' first table's columns as they were then, whatever TableName they pass.
+    ''' The columns of the table BD_FindColumn last read, filled again for another TableName and
+    ''' cleared by BD_AddColumn.
     ''' </summary>
     Dim bd_findColumn_cache As New DataTable
 #End Region
@@ -46,7 +46,7 @@ Module mod_DB_INI
                 Try
                     ' Only a marker file is written here, and the message tells the user the
                     ' database goes on restart.
-                    System.IO.File.Create(SD.PATH.WorkDir & "db.delete")
+                    System.IO.File.Create(SD.PATH.WorkDir & "db.delete").Close()
                     MessageBox.Show("The database will be deleted when restart EBSpro.", "DataBase", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Application.Restart()
                 Catch exx As Exception
@@ -136,9 +136,12 @@ Module mod_DB_INI
             If DefaultValue.Length > 0 Then
                 DefaultValue = "DEFAULT(" & DefaultValue & ")"
             End If
-            Cmd.CommandText = "ALTER TABLE " & TableName & " ADD COLUMN " & ColumnName & " " & c_type & " " & DefaultValue
-            D("BD_AddColumn: " & ColumnName & " - " & c_type & " - " & DefaultValue & " in " & TableName, DebugType.ShowDate)
-            Cmd.ExecuteNonQuery()
+            SyncLock sqlLock
+                Cmd.CommandText = "ALTER TABLE " & TableName & " ADD COLUMN " & ColumnName & " " & c_type & " " & DefaultValue
+                D("BD_AddColumn: " & ColumnName & " - " & c_type & " - " & DefaultValue & " in " & TableName, DebugType.ShowDate)
+                Cmd.ExecuteNonQuery()
+                bd_findColumn_cache = New DataTable
+            End SyncLock
             Return True
         Catch ex As SQLiteException
             D(ex.Message, DebugType.ShowError)
@@ -151,7 +154,8 @@ Module mod_DB_INI
         Try
             SyncLock sqlLock
                 D("BD_FindColumn: " & ColumnName & ", table: " & TableName, DebugType.ShowElapsedTime, 5)
-                If bd_findColumn_cache.Columns.Count = 0 Then
+                If bd_findColumn_cache.Columns.Count = 0 OrElse bd_findColumn_cache.TableName <> TableName Then
+                    bd_findColumn_cache = New DataTable(TableName)
                     Using findCmd As New SQLiteCommand
                         findCmd.CommandText = "SELECT * FROM " & TableName
                         ' A second connection built from Conn, so filling the schema never touches
@@ -280,10 +284,10 @@ Module mod_DB_INI
                         Cmd.Parameters.AddWithValue("@locktime", item.LockTime)
                         Cmd.Parameters.AddWithValue("@user_info", item.Report_Text)
                         Cmd.Parameters.AddWithValue("@info", item.Info)
-                        ' tp_count is the length of the whole Data array, stored the same on every
-                        ' row of this call. BD_LoadReportsList2 uses it to decide where one scan
-                        ' ends.
-                        Cmd.Parameters.AddWithValue("@tp_count", Data.Count)
+                        ' tp_count is the number of items with Freq > 0, the rows this call writes
+                        ' to Reports, stored the same on every row of this call. BD_LoadReportsList2
+                        ' uses it to decide where one scan ends.
+                        Cmd.Parameters.AddWithValue("@tp_count", Data.Count(Function(x) x.Freq > 0))
                         Cmd.Parameters.AddWithValue("@feedtype", item.Report_Type)
                         Cmd.Parameters.AddWithValue("@timestamp_tp", item.Timestamp)
                         Cmd.Parameters.AddWithValue("@profile_id", Profile_ID)
@@ -330,10 +334,12 @@ Module mod_DB_INI
         Try
             D("Start", DebugType.ShowElapsedTime)
             Dim itm As New SEARCH_RESULT_PLUS
-            For Each itm In Items
-                Cmd.CommandText = "DELETE FROM " & Table & " WHERE(profile_id = '" & ProfileID & "' AND freq = '" & itm.Freq & "' AND pol = '" & itm.Pol & "')"
-                Cmd.ExecuteNonQuery()
-            Next
+            SyncLock sqlLock
+                For Each itm In Items
+                    Cmd.CommandText = "DELETE FROM " & Table & " WHERE(profile_id = '" & ProfileID & "' AND freq = '" & itm.Freq & "' AND pol = '" & itm.Pol & "')"
+                    Cmd.ExecuteNonQuery()
+                Next
+            End SyncLock
             Return True
         Catch ex As Exception
             D(ex.Message, DebugType.ShowError)
@@ -349,8 +355,10 @@ Module mod_DB_INI
     Public Sub BD_RemoveProfile(ByVal TableName As String, ByVal ID As String, ByVal ProfileID As Integer)
         Try
             D("BD_RemoveProfile (" & TableName & ", " & ID & ", " & ProfileID & ")", DebugType.ShowElapsedTime)
-            Cmd.CommandText = "DELETE FROM " & TableName & " WHERE(id = '" & Replace(ID, "'", "''") & "' AND profile_id = '" & ProfileID & "')"
-            Cmd.ExecuteNonQuery()
+            SyncLock sqlLock
+                Cmd.CommandText = "DELETE FROM " & TableName & " WHERE(id = '" & Replace(ID, "'", "''") & "' AND profile_id = '" & ProfileID & "')"
+                Cmd.ExecuteNonQuery()
+            End SyncLock
             D("End", DebugType.ShowElapsedTime)
         Catch ex As Exception
             D(ex.Message, DebugType.ShowError)
