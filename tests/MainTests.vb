@@ -157,6 +157,7 @@ Public Class MainTests
                 f.PlayInter("Player 1", New SEARCH_RESULT_PLUS With {.SatID = "0192", .Freq = 11479000, .Pol = POLARIZATION.POL_H}, fMain.TuningEnabled.OFF_)
                 WaitFor(Function() File.Exists(args) AndAlso New FileInfo(args).Length > 0)
                 Assert.Equal("--ts-csa-ck=1122334455667788 --ts-csa2-ck=1122334455667788", File.ReadAllText(args).Trim())
+                Assert.Equal(" --ts-csa-ck=112233445566 --ts-csa2-ck=112233445566", GetVars("", New SEARCH_RESULT_PLUS, "1122-3344-5566"))
             Finally
                 IniConfig.RemoveSection("Player 1")
                 IniConfig.RemoveSection("Keys")

@@ -87,6 +87,36 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub SatFeeds_FeedsOnlyAsksForFeedsInTheRange_ACompactJsonArrayIsRead()
+        Dim prefix As String = "http://127.0.0.1:" & FreePort() & "/", query As String = ""
+        Dim server As New Net.HttpListener
+        server.Prefixes.Add(prefix) : server.Start()
+        Dim serve = Threading.Tasks.Task.Run(Sub()
+                                                 For i As Integer = 1 To 2
+                                                     Dim c = server.GetContext() : query = c.Request.QueryString("s")
+                                                     Dim body As Byte() = Text.Encoding.UTF8.GetBytes("[{""a"":1}]")
+                                                     c.Response.OutputStream.Write(body, 0, body.Length) : c.Response.Close()
+                                                 Next
+                                             End Sub)
+        Try
+            SD.URLS.sf_server = prefix
+            SD.LNB.START_RANGE = 10700 : SD.LNB.STOP_RANGE = 12750
+            GetSatFeedsList("0192", Nothing, 50, enumSatFeedsFilter.feeds_only)
+            Assert.Equal("[btype=2 AND freq >= 10700000 AND freq <= 12750000]", query)
+            Dim arr As Newtonsoft.Json.Linq.JArray = Nothing
+            Assert.True(GetHTTP_JSON(prefix, Nothing, Nothing, arr))
+            Assert.Equal(1, arr.Count)
+        Finally
+            server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GetStrPart_ReturnsTheTextBetweenTheDelimiters()
+        Assert.Equal("b", GetStrPart("a(b)c", "(", ")"))
+    End Sub
+
+    <Fact>
     Public Sub Cul_RejectsMalformedInput_AndNoServerIsNoNetwork()
         SD.URLS.reg_server = "http://127.0.0.1:" & FreePort() & "/register"
         Assert.Equal(Cul_Errors.Invalid_data_input, CUL("not-a-mail", "secret", True))

@@ -169,7 +169,7 @@ Public Module mod_ITEMS
             sparams.Add("start", SD.LNB.START_RANGE)
             sparams.Add("stop", SD.LNB.STOP_RANGE)
             sparams.Add("filter", mode)
-            sparams.Add("inmhz", "1")
+            sparams.Add("inmhz", InMHz)
 
             ' The response is kept in HTMLCodeReports, replacing its previous content.
             HTMLCodeReports = httpFunc(SD.URLS.sf_server, Nothing, sparams, "", "", httpStatus, err)
@@ -232,13 +232,13 @@ Public Module mod_ITEMS
                     sparams.Add("limit", Limit)
                     sparams.Add("satid", SatID)
                     sparams.Add("s", "[btype=1 AND " & sFreq & "]")
-                ' No "s" condition is sent here, so this filter gets no frequency bounds.
                 Case enumSatFeedsFilter.feeds_only
                     sparams.Add("mode", "app")
                     sparams.Add("var", "date")
                     sparams.Add("order", "DESC")
                     sparams.Add("limit", Limit)
                     sparams.Add("satid", SatID)
+                    sparams.Add("s", "[btype=2 AND " & sFreq & "]")
                 Case enumSatFeedsFilter.apsk_16_32
                     sparams.Add("mode", "app")
                     sparams.Add("var", "date")
@@ -646,6 +646,7 @@ Public Module mod_ITEMS
                         If CInt(diff) <= SD.FILTERS.Umbral_BlackList Then
                             lw.Remove()
                             nRemoved += 1
+                            Exit For
                         End If
                     End If
                 Next

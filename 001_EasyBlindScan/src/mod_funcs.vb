@@ -466,10 +466,10 @@ Module mod_funcs
                 Try
                     ' The slice keeps two characters before the first "{" and two after the last
                     ' "}", and the result must parse as a JSON array. Example: for 'x [{"a":1}]
-                    ' y', ini = 1 and fin = 12, which gives ' [{"a":1}] '. A start below 0 or an
-                    ' end past the body throws, and that is reported as JSON_PARSE_ERROR.
-                    Dim ini As Integer = JSON_Result.IndexOf("{") - 2
-                    Dim fin As Integer = JSON_Result.LastIndexOf("}") + 3
+                    ' y', ini = 1 and fin = 12, which gives ' [{"a":1}] '. The slice is kept within
+                    ' the body, so a compact '[{"a":1}]' is taken whole.
+                    Dim ini As Integer = Math.Max(JSON_Result.IndexOf("{") - 2, 0)
+                    Dim fin As Integer = Math.Min(JSON_Result.LastIndexOf("}") + 3, JSON_Result.Length)
                     Dim rootobject As Newtonsoft.Json.Linq.JArray = Newtonsoft.Json.Linq.JArray.Parse(JSON_Result.Substring(ini, fin - ini))
                     ArrJson = rootobject
                     Return True
@@ -1025,7 +1025,7 @@ L0:
 
     Public Function GetStrPart(ByVal Str As String, ByVal leftChart As String, ByVal rightChart As String) As String
         Try
-            Str = Str.Substring(Str.IndexOf(leftChart) + 1, Str.LastIndexOf(rightChart) - 1)
+            Str = Str.Substring(Str.IndexOf(leftChart) + 1, Str.LastIndexOf(rightChart) - Str.IndexOf(leftChart) - 1)
             Return Str
         Catch
             Return String.Empty
@@ -1045,6 +1045,7 @@ L0:
             If Not SubCarpeta = String.Empty Then SubCarpeta = "\" & SubCarpeta
             Var_Temp = Reg_SubKey.CreateSubKey("Software\Obvitro-Software\" & My.Application.Info.Title & SubCarpeta)
             Var_Temp.SetValue(Titulo, Parametro)
+            Var_Temp.Close()
             SubCarpeta = ""
             Reg_SubKey.Close()
             Return True
@@ -1306,13 +1307,13 @@ L0:
             If VLC_Key.Length >= 12 Then
                 Dim mKEy As String = VLC_Key : mKEy = mKEy.Replace(" ", "") : mKEy = mKEy.Replace("-", "") : mKEy = mKEy.Replace(vbCrLf, "") : mKEy = mKEy.ToUpper
                 CSA_Key = mKEy
-                If VLC_Key.Length = 12 Then
+                If mKEy.Length = 12 Then
                     CSA_Mode = "BISS-1"
                     sPattern = sPattern & " --ts-csa-ck=" & mKEy & " --ts-csa2-ck=" & mKEy
-                ElseIf VLC_Key.Length = 16 Then
+                ElseIf mKEy.Length = 16 Then
                     CSA_Mode = "BISS-E"
                     sPattern = sPattern & " --ts-csa-ck=" & mKEy & " --ts-csa2-ck=" & mKEy
-                ElseIf VLC_Key.Length = 32 Then
+                ElseIf mKEy.Length = 32 Then
                     CSA_Mode = "DCW"
                     Dim mKEy1 As String = mKEy.Substring(0, 16)
                     Dim mKEy2 As String = mKEy.Substring(16, 16)
