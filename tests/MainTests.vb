@@ -46,6 +46,15 @@ Public Class MainTests
             Assert.True(BD_LoadReportsList(SD.PROFILE.ProfileID, "0192", scans, True))
             Assert.True(BD_LoadTransponders(TableName, SD.PROFILE.ProfileID, "0192", CLng(scans.Last.Value), saved, n))
             Assert.Equal(listed.OrderBy(Function(x) x), saved.Select(Function(s) s.Freq).OrderBy(Function(x) x))
+            ' A scan whose array holds an item without frequency is still listed by BD_LoadReportsList2.
+            Dim sat As String = "T" & GetTimestampUtc()
+            Assert.True(BD_Save(TableName, SD.PROFILE.ProfileID, sat, GetTimestampUtc(), 0, {saved(0), New SEARCH_RESULT_PLUS}))
+            Assert.True(BD_LoadReportsList2(SD.PROFILE.ProfileID, sat, scans, True))
+            Assert.Single(scans)
+            ' BD_FindColumn answers for the table asked, not the one it read first.
+            Assert.True(BD_Execute("CREATE TABLE IF NOT EXISTS OtherCols (a INTEGER)"))
+            Assert.True(BD_FindColumn("freq", TableName))
+            Assert.False(BD_FindColumn("freq", "OtherCols"))
         End Using
     End Sub
 
@@ -148,6 +157,7 @@ Public Class MainTests
                 f.PlayInter("Player 1", New SEARCH_RESULT_PLUS With {.SatID = "0192", .Freq = 11479000, .Pol = POLARIZATION.POL_H}, fMain.TuningEnabled.OFF_)
                 WaitFor(Function() File.Exists(args) AndAlso New FileInfo(args).Length > 0)
                 Assert.Equal("--ts-csa-ck=1122334455667788 --ts-csa2-ck=1122334455667788", File.ReadAllText(args).Trim())
+                Assert.Equal(" --ts-csa-ck=112233445566 --ts-csa2-ck=112233445566", GetVars("", New SEARCH_RESULT_PLUS, "1122-3344-5566"))
             Finally
                 IniConfig.RemoveSection("Player 1")
                 IniConfig.RemoveSection("Keys")
