@@ -68,6 +68,8 @@ Public Class ScreensTests
         main.Show()
         Dim m As New fMultiSat
         m.Show()
+        ' The worker's control work must reach the window's own thread (the check a debugger turns on).
+        Control.CheckForIllegalCrossThreadCalls = True
         Dim rows = m.lstProfiles.Items.Cast(Of ListViewItem)().ToList()
         Assert.Equal({"Astra 19.2E", "Hotbird 13.0E"}, rows.Select(Function(r) r.SubItems(1).Text))
         rows.ForEach(Sub(r) r.Checked = True)
@@ -84,6 +86,12 @@ Public Class ScreensTests
         Assert.All(rows, Sub(r) Assert.Equal({"Done.", "1"}, {r.SubItems(4).Text, r.SubItems(5).Text}))
         Assert.Equal("Hotbird 13.0E", main.cGlobalProfiles.Text)
         Assert.Equal(3, main.lstBLScan.Items.Count)
+        Control.CheckForIllegalCrossThreadCalls = False
+        ' A ticked last entry leaves the profiles appended after it unticked.
+        IniConfig.RemoveSection("MultiSat")
+        IniConfig.SetKeyValue("MultiSat", "item_0", "1|Astra 19.2E", "")
+        m.LoadSettings()
+        Assert.Equal({True, False}, m.lstProfiles.Items.Cast(Of ListViewItem)().Select(Function(r) r.Checked))
         m.Dispose()
     End Sub
 

@@ -28,7 +28,7 @@ Public Class fMultiSat
         lstProfiles.Items.Clear()
         For b As Integer = 0 To 100
             Dim profile As String = IniConfig.GetKeyValue("MultiSat", "item_" & b, "")
-            Dim checked As Integer
+            Dim checked As Integer = 0
             If profile <> String.Empty Then
                 ' The first character is the tick flag, and the profile name starts at index 2,
                 ' after the one-character flag and its separator.
@@ -55,7 +55,7 @@ Public Class fMultiSat
                         If dType.Length = 0 Then
                             ' Removes the trailing " → ". For example, "DiSEqC 1.0|2" and "DiSEqC
                             ' 1.1|5" give "DiSEqC 1.0 (2) → DiSEqC 1.1 (5)".
-                            If diseqc.Length > dv.Length Then
+                            If diseqc.EndsWith(dv) Then
                                 diseqc = diseqc.Substring(0, diseqc.Length - dv.Length)
                             End If
                             Exit For
@@ -117,17 +117,17 @@ Public Class fMultiSat
 
     Private Sub work_BSControl_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles work_BSControl.DoWork
         Do
-            btnStart.Text = "Stop"
+            Me.Invoke(Sub() btnStart.Text = "Stop")
             For a As Integer = 0 To lstProfiles.Items.Count - 1
                 ' A profile is only started when the main scan is Idle or ScanDone. Otherwise that
                 ' ticked row is skipped on this pass.
                 If (BLScanStatus = BLScanStates.Idle Or BLScanStatus = BLScanStates.ScanDone) And (BLScanStatus <> BLScanStates.DiseqcScanning Or BLScanStatus <> BLScanStates.ReachNowPort) Then
-                    If lstProfiles.Items(a).Checked Then
+                    If Me.Invoke(Function(i As Integer) lstProfiles.Items(i).Checked, a) Then
                         work_BSControl.ReportProgress(0, a)
                         ' Gives the main window time to apply the profile selected by progress
                         ' code 0.
                         Thread.Sleep(1000)
-                        Do Until BLScan_Busy = False Or LoadTP_Busy = False
+                        Do Until BLScan_Busy = False And LoadTP_Busy = False
                             Thread.Sleep(500)
                             If work_BSControl.CancellationPending Then
                                 Exit Sub
@@ -147,7 +147,7 @@ Public Class fMultiSat
                     Exit For
                 End If
             Next
-        Loop While chkLoop.Checked And work_BSControl.CancellationPending = False
+        Loop While Me.Invoke(Function() chkLoop.Checked) And work_BSControl.CancellationPending = False
         ' Leaves the main scan in a state that lets the next run start.
         BLScanStatus = BLScanStates.ScanDone
     End Sub
