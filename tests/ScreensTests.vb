@@ -155,8 +155,13 @@ Public Class ScreensTests
     <Fact>
     Public Sub DevInfo_ListsTheStandInTunersCapabilitiesAndMAC()
         Assert.True(mod_DLL.StartDevice(0))
+        SD.PATH.Software = Here & Path.DirectorySeparatorChar
+        Dim log As String = Path.Combine(Here, "streamreader.log")
+        File.WriteAllText(log, "2024-05-01 10:00:00.000 Tuner filter: " & SD.DEVICE.name & vbCrLf)
         Dim f As New fDevInfo
         f.Show()
+        File.AppendAllText(log, "2024-05-01 10:00:01.000 StopDVB" & vbCrLf)
+        File.Delete(log)
         Dim rows = f.lstCaps.Items.Cast(Of ListViewItem)().ToList()
         Dim green = Function(name As String) rows.First(Function(r) r.SubItems(1).Text.StartsWith(name & " ")).ImageIndex = 1
         For Each c In {"BLScan", "IQScan", "MISSEL", "SigInfo", "PLSSEL", "GetMac"}

@@ -125,10 +125,11 @@ Public Class fDevInfo
                 Dim sText As String = String.Empty
                 Dim sResult As String = String.Empty
                 sText = inputFile.ReadToEnd
+                inputFile.Close()
                 Dim needle As String = "Tuner filter: " + SD.DEVICE.name
                 ' LastIndexOf means only the most recent block for this device is used.
                 Dim startIndex = sText.LastIndexOf(needle)
-                Dim s = sText.Substring(startIndex - 23, sText.Length - startIndex).Split(System.Environment.NewLine)
+                Dim s = sText.Substring(startIndex - 23).Split(System.Environment.NewLine)
                 ' Lines are collected from the device's "Tuner filter" line until the first
                 ' "StopDVB".
                 For i = 0 To s.Length - 1
