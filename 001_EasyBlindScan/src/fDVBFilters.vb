@@ -117,6 +117,7 @@ Public Class fDVBFilters
 
                 D("List: " & lstObjFilters.Items.Count & ", PIDManager: " & list_PIDS.Count & ", forceReload: " & forceReload, DebugType.ShowDate, 0)
             Else
+                lstObjFilters.SetObjects(New List(Of cls_PIDFiltering.PID_Manager))
                 lstObjFilters.EmptyListMsg = "Anormal PID usage. Show list cancelled."
             End If
 
@@ -161,10 +162,10 @@ Public Class fDVBFilters
             If work_RefreshFilters.CancellationPending Then
                 Exit Do
             Else
-                Stats()
+                Me.Invoke(Sub() Stats())
 
                 If cnt >= 2 Then
-                    ReloadFilters(Not SD.SIGNAL.IsPIDFilterWorking)
+                    Me.Invoke(Sub() ReloadFilters(Not SD.SIGNAL.IsPIDFilterWorking))
                     cnt = 0
                 End If
 
@@ -221,9 +222,12 @@ Public Class fDVBFilters
 
     ''' <summary>
     ''' Closing is always cancelled and the form only hides, so the instance and its list survive.
-    ''' The worker is stopped here and restarted from VisibleChanged when the form is shown again.
+    ''' The position is saved here, as FormClosed does not run. The worker is stopped here and
+    ''' restarted from VisibleChanged when the form is shown again, or when it ends if it was still
+    ''' stopping then.
     ''' </summary>
     Private Sub fDVBFilters_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        SaveFormPosition("DVBFilters", Me)
         work_RefreshFilters.CancelAsync()
         e.Cancel = True
         Me.Hide()
@@ -300,6 +304,10 @@ Public Class fDVBFilters
             If Not work_RefreshFilters.IsBusy Then work_RefreshFilters.RunWorkerAsync()
         End If
 
+    End Sub
+
+    Private Sub work_RefreshFilters_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles work_RefreshFilters.RunWorkerCompleted
+        If Me.Visible Then work_RefreshFilters.RunWorkerAsync()
     End Sub
 
 End Class
