@@ -24,7 +24,7 @@ Public Class fPIDs
         work_timer.CancelAsync()
     End Sub
     ''' <summary>
-    ''' Kept at form level so the tooltip handler can map a hovered bar back to its PID label.
+    ''' The labels of the round the worker is sampling; each drawn round keeps its own in the chart.
     ''' </summary>
     Dim PIDs(-1) As String
     Private Sub fPIDs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -85,17 +85,14 @@ Public Class fPIDs
 
 
     Private Sub work_timer_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles work_timer.DoWork
-        ' The worker writes to the chart directly from its own thread, so the cross-thread check
-        ' is turned off to stop it throwing.
-        Control.CheckForIllegalCrossThreadCalls = False
         TS.StatsFLAG = True
         ' The stream is started only when the PID filter is not already running.
         If SD.SIGNAL.IsPIDFilterWorking = False Then
             TS.StartStream(True)
         End If
         If SD.SIGNAL.IsPIDFilterWorking Then
-            graphRF.GraphPane.Title.Text = "Gathering data. Please wait ..."
-            graphRF.Refresh()
+            Me.Invoke(Sub() graphRF.GraphPane.Title.Text = "Gathering data. Please wait ...")
+            Me.Invoke(Sub() graphRF.Refresh())
             Do While Not work_timer.CancellationPending
                 Threading.Thread.Sleep(100)
 
@@ -105,6 +102,7 @@ Public Class fPIDs
                 ' This is the 3 second sampling window; the division by 3 below must match it.
                 Threading.Thread.Sleep(3000)
                 Dim Speed(0) As Double
+                ReDim PIDs(-1)
                 Dim Y As Integer = 0
                 Dim X As Integer = 0
                 Dim SC As Integer = 0
@@ -126,13 +124,15 @@ Public Class fPIDs
                     End If
                 Next
                 Dim Title As String = "Stats (" & PIDs.Count & " Active PIDs / " & SC & " scrambled)"
-                SetGraphConfig(graphRF, PIDs, Speed, Title)
+                ' A close during the sampling window has cancelled the worker and disposed the chart.
+                If Not work_timer.CancellationPending Then Me.Invoke(Sub() SetGraphConfig(graphRF, PIDs, Speed, Title))
             Loop
             TS.StatsFLAG = False
 
         Else
-            graphRF.GraphPane.Title.Text = "No data! Please lock a TP before use this feature!"
-            graphRF.Refresh()
+            TS.StatsFLAG = False
+            Me.Invoke(Sub() graphRF.GraphPane.Title.Text = "No data! Please lock a TP before use this feature!")
+            Me.Invoke(Sub() graphRF.Refresh())
         End If
     End Sub
 
@@ -181,9 +181,10 @@ Public Class fPIDs
             Unity = "Mbps"
             BPS = Math.Round((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
         End If
-        ' Guards against PIDs having been resized by the worker between drawing and hovering.
-        If UBound(PIDs) >= curve(iPt).X - 1 Then
-            Result = "PID: " & PIDs(curve(iPt).X - 1) & ", Speed: ~ " & BPS & " " & Unity
+        ' Reads the labels the chart was drawn with, which the worker does not change; the single
+        ' zero bar of a round without PIDs has none.
+        If UBound(pane.XAxis.Scale.TextLabels) >= curve(iPt).X - 1 Then
+            Result = "PID: " & pane.XAxis.Scale.TextLabels(curve(iPt).X - 1) & ", Speed: ~ " & BPS & " " & Unity
         Else
             Result = String.Empty
         End If
