@@ -45,7 +45,7 @@ Partial Public Class fAnalyzer
     Private Sub btnDT_SetPLS_Click(sender As Object, e As EventArgs) Handles btnDT_SetPLS.Click
         If cDT_PLSMode.SelectedIndex <= 2 And IsPro Then
             If (GetCaps() And &H40000) <> 0 Then
-                If cPLMode.SelectedIndex = -1 Then
+                If cDT_PLSMode.SelectedIndex = -1 Then
                     cDT_PLSMode.SelectedIndex = 2
                 End If
                 Dim r As Boolean = PLSSel(cDT_PLSMode.SelectedIndex, CInt(nDT_PLSCode.Value))
@@ -663,7 +663,7 @@ Partial Public Class fAnalyzer
     ''' leave the selection unchanged.
     ''' </summary>
     Private Sub nPLCode_TextChanged(sender As Object, e As EventArgs) Handles nPLCode.TextChanged
-        If cPLMode.Items.Count >= 2 Then
+        If cPLMode.Items.Count >= 3 Then
             If nPLCode.Value = 0 Then
                 cPLMode.SelectedIndex = 2
             ElseIf nPLCode.Value > 0 Then
