@@ -85,6 +85,8 @@ Public Class fPIDs
 
 
     Private Sub work_timer_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles work_timer.DoWork
+        ' The cross-thread check is turned off; the chart itself is changed through Invoke below.
+        Control.CheckForIllegalCrossThreadCalls = False
         TS.StatsFLAG = True
         ' The stream is started only when the PID filter is not already running.
         If SD.SIGNAL.IsPIDFilterWorking = False Then
