@@ -105,4 +105,22 @@ Public Class TunerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TCPStreamFunc_NoClientYet_EveryPacketStillPassesTheOtherOutputs()
+        Dim port As Integer
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start() : port = CType(free.LocalEndpoint, Net.IPEndPoint).Port : free.Stop()
+        TS.TCPStreamFunc(True, port, 188 * 2)
+        TS.StartStream(False)
+        Try
+            Dim pk(188 * 4) As Byte
+            For i As Integer = 0 To 3 : pk(i * 188) = &H47 : Next
+            TS.StreamSize = 0
+            TS.WriteData(pk, 188 * 4)
+            Assert.Equal(188L * 4, TS.StreamSize)
+        Finally
+            TS.TCPStreamFunc(False, port, 188 * 2)
+        End Try
+    End Sub
+
 End Class

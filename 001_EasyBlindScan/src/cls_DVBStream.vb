@@ -747,7 +747,7 @@ Public Class cls_DVBStream
 
     Private Sub WriteTCP(ByVal Data() As Byte, ByVal len As Integer)
         Try
-            If TCPStreamFLAG And isTCPClientConnected AndAlso client.Client.Connected And clientStream.CanWrite Then
+            If TCPStreamFLAG And isTCPClientConnected AndAlso client.Client.Connected AndAlso clientStream.CanWrite Then
                 clientStream.Write(Data, 0, len)
             End If
         Catch ex As System.Net.Sockets.SocketException
