@@ -380,7 +380,7 @@ Public Class DVBStream
     Public Sub WriteNETTS(ByVal p() As Byte)
         Try
             If udpClient.Client.Connected Then udpClient.Send(p, UBound(p))
-        Catch ex As IO.IOException
+        Catch ex As SocketException
             LogMsg(ex.Message, LogType.ERR)
             LogMsg(ex.StackTrace, LogType.ERR)
         End Try
