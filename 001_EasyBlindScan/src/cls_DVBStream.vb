@@ -184,9 +184,11 @@ Public Class cls_DVBStream
             SetBufferSize(buffer_size, 0)
             Network_Port = TCPPort
             TCP_port_set = TCPPort
-            buffer_pos_tcp = 0
-            chunk_pos = 0
-            chunk_len = 0
+            SyncLock lockThis
+                buffer_pos_tcp = 0
+                chunk_pos = 0
+                chunk_len = 0
+            End SyncLock
             If Not (SD.SIGNAL.IsPIDFilterWorking) Then
                 StartStream(Stream)
             End If
