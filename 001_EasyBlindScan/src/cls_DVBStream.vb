@@ -539,7 +539,7 @@ Public Class cls_DVBStream
                         If RecordCloseFileFLAG Then
                             Try
                                 RecordCloseFileFLAG = False
-                                WriteTS(WData, WKCount)
+                                wFile.Write(WData, 0, WKCount)
                                 wFile.Flush()
                                 wFile.Close()
                                 D("wFile Flush & Dispose OK")
