@@ -89,6 +89,7 @@ Public Class DVBStream
                 ' WriteTS. The 100 ms wait comes between the two.
                 RecordFLAG = Record
                 System.Threading.Thread.Sleep(100)
+                WriteTS(RecFile, bTSr)
                 fileReader.Close() ' Close the file linked to fileReader.
                 ' Stopping without KeepFile deletes the recording.
                 If Not KeepFile Then IO.File.Delete(RecFile)
@@ -199,7 +200,7 @@ Public Class DVBStream
                 If bTSlen >= 65424 Then
                     ' When recording too, the recording path adds the bytes, so counting here as
                     ' well would count them twice.
-                    If Not RecordFLAG Then StreamSize += bTS.Length ' NOT RECORD, NO FILE WRITE
+                    If Not RecordFLAG Then StreamSize += bTSlen ' NOT RECORD, NO FILE WRITE
                     WriteNETTS(bTS)
                     bTSlen = 0
                 End If
@@ -219,7 +220,7 @@ Public Class DVBStream
                     bTSrlen += 188
                     ' 9400 is 50 packets of 188 bytes.
                     If bTSrlen >= 9400 Then
-                        StreamSize += bTSr.Length
+                        StreamSize += bTSrlen
                         WriteTS(RecFile, bTSr)
                         bTSrlen = 0
                     End If
@@ -228,7 +229,7 @@ Public Class DVBStream
                     Array.ConstrainedCopy(bTech, 0, bTSr, bTSrlen, 188)
                     bTSrlen += 188
                     If bTSrlen >= 9400 Then
-                        StreamSize += bTSr.Length
+                        StreamSize += bTSrlen
                         WriteTS(RecFile, bTSr)
                         bTSrlen = 0
                     End If
@@ -362,6 +363,7 @@ Public Class DVBStream
             fileReader.Seek(0, IO.SeekOrigin.End)
             fileReader.Write(p, 0, bTSrlen)
         Catch ex As IO.IOException
+            RecordFLAG = False
             LogMsg(ex.Message, LogType.ERR)
             LogMsg(ex.StackTrace, LogType.ERR)
         End Try
