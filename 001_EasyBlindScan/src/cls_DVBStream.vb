@@ -197,6 +197,8 @@ Public Class cls_DVBStream
         Else
             isTCPClientConnected = False
             TCP_port_set = 0
+            If serverSocket IsNot Nothing Then serverSocket.Stop()
+            current_tcp_port = 1
         End If
 
         TCPStreamFLAG = Stream
@@ -210,12 +212,14 @@ Public Class cls_DVBStream
 
     Private Sub ListenForClients()
         Try
-            ' current_tcp_port starts at 1, so the first call always creates the listener. Later
-            ' calls reuse it unless the port changed.
+            ' current_tcp_port starts at 1, and a switch-off sets it back, so the first call
+            ' after either creates the listener. Later calls reuse it unless the port changed; a
+            ' new port stops the old listener, which ends its thread.
             If current_tcp_port <> Network_Port Then
                 ' Get a TCP/IP socket.
                 D("New TCP Port set! (New: " & Network_Port & ", old: " & current_tcp_port & ")", DebugType.ShowDate, 5)
                 isTCPClientConnected = False
+                If serverSocket IsNot Nothing Then serverSocket.Stop()
                 serverSocket = New TcpListener(System.Net.IPAddress.Any, Network_Port)
 
                 TCP_port_set = Network_Port
@@ -224,10 +228,13 @@ Public Class cls_DVBStream
             End If
 
             ' AcceptTcpClient blocks until a connection arrives. Each connection gets its own
-            ' thread, but the client field is overwritten, so only the newest connection receives
-            ' stream data. The loop ends only when the listener throws.
+            ' thread, but the client field is overwritten and the previous client closed, so only
+            ' the newest connection receives stream data. The loop ends only when the listener
+            ' throws.
             Do While True
-                client = serverSocket.AcceptTcpClient() ' wait for new connection
+                Dim newClient As TcpClient = serverSocket.AcceptTcpClient() ' wait for new connection
+                If client IsNot Nothing Then client.Close()
+                client = newClient
                 client.ReceiveTimeout = 500
 
                 Dim thread2 As New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf HandleClientComm)) With {.Priority = Threading.ThreadPriority.Lowest}
