@@ -329,6 +329,7 @@ Public Class cls_DVBStream
             cnt_pk = 0
             sync_pos_start = -1
             ts_ready = False
+            bytesWrite = 188
 
             If StartStream1 Then
                 ' Any existing filter on Filter8192 is deleted first so a restart does not leave
@@ -698,7 +699,7 @@ Public Class cls_DVBStream
                     If (payload(0) <> SYNC_BYTE) Then
                         sync_pos_start = -1
                     End If
-                    If (ts_ready = True) Then
+                    If (ts_ready = True And sync_pos_start >= 0) Then
                         WriteData(payload, bytesWrite)
                     End If
                     ' Moves i to the start of the next packet; the For loop adds the final 1.
