@@ -156,6 +156,12 @@ Public Class AnalyzerTests
         Assert.EndsWith(".ts", TS.RecFile)
         Assert.True(rec.Length >= 1880 And rec.Length Mod 188 = 0)
         Assert.Equal(&H47, rec(0))
+        ' Started again while recording (as PlayInter's file output is), the file starts afresh.
+        TS.RecordFileFunc(True, TS.RecFile) : WaitFor(Function() TS.RecPackets >= 100)
+        TS.RecordFileFunc(True, TS.RecFile) : Threading.Thread.Sleep(300)
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        TS.RecordFileFunc(False, TS.RecFile, True)
+        Assert.True(New FileInfo(TS.RecFile).Length <= TS.RecPackets * 188)
     End Sub
 
     <Fact>

@@ -89,6 +89,10 @@ Public Class cls_DVBStream
                 ' without truncating it, and writing starts at position 0.
                 If KeepFile = False Then
                     RecordFLAG = RecordingMode.Off
+                    ' A start while recording closes the file in use first (under the callback's lock).
+                    SyncLock lockThis
+                        If wFile IsNot Nothing Then wFile.Close()
+                    End SyncLock
                     D("Creating new TS File .... " & RecFile)
                     wFile = New FileStream(RecFile, FileMode.Create, FileAccess.ReadWrite, FileShare.ReadWrite, 9400, False)
                     wFile.Flush()
