@@ -110,7 +110,7 @@ Public Class TunerTests
         Dim port As Integer
         Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         free.Start() : port = CType(free.LocalEndpoint, Net.IPEndPoint).Port : free.Stop()
-        TS.TCPStreamFunc(True, port, 188 * 2)
+        TS.TCPStreamFunc(True, port, 188 * 2) ' no client connects; the tuner feed is stopped so only these packets pass
         TS.StartStream(False)
         Try
             Dim pk(188 * 4) As Byte
