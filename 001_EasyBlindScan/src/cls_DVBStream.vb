@@ -89,6 +89,10 @@ Public Class cls_DVBStream
                 ' without truncating it, and writing starts at position 0.
                 If KeepFile = False Then
                     RecordFLAG = RecordingMode.Off
+                    ' A start while recording closes the file in use first (under the callback's lock).
+                    SyncLock lockThis
+                        If wFile IsNot Nothing Then wFile.Close()
+                    End SyncLock
                     D("Creating new TS File .... " & RecFile)
                     wFile = New FileStream(RecFile, FileMode.Create, FileAccess.ReadWrite, FileShare.ReadWrite, 9400, False)
                     wFile.Flush()
@@ -184,9 +188,11 @@ Public Class cls_DVBStream
             SetBufferSize(buffer_size, 0)
             Network_Port = TCPPort
             TCP_port_set = TCPPort
-            buffer_pos_tcp = 0
-            chunk_pos = 0
-            chunk_len = 0
+            SyncLock lockThis
+                buffer_pos_tcp = 0
+                chunk_pos = 0
+                chunk_len = 0
+            End SyncLock
             If Not (SD.SIGNAL.IsPIDFilterWorking) Then
                 StartStream(Stream)
             End If
@@ -195,6 +201,8 @@ Public Class cls_DVBStream
         Else
             isTCPClientConnected = False
             TCP_port_set = 0
+            If serverSocket IsNot Nothing Then serverSocket.Stop()
+            current_tcp_port = 1
         End If
 
         TCPStreamFLAG = Stream
@@ -208,12 +216,14 @@ Public Class cls_DVBStream
 
     Private Sub ListenForClients()
         Try
-            ' current_tcp_port starts at 1, so the first call always creates the listener. Later
-            ' calls reuse it unless the port changed.
+            ' current_tcp_port starts at 1, and a switch-off sets it back, so the first call
+            ' after either creates the listener. Later calls reuse it unless the port changed; a
+            ' new port stops the old listener, which ends its thread.
             If current_tcp_port <> Network_Port Then
                 ' Get a TCP/IP socket.
                 D("New TCP Port set! (New: " & Network_Port & ", old: " & current_tcp_port & ")", DebugType.ShowDate, 5)
                 isTCPClientConnected = False
+                If serverSocket IsNot Nothing Then serverSocket.Stop()
                 serverSocket = New TcpListener(System.Net.IPAddress.Any, Network_Port)
 
                 TCP_port_set = Network_Port
@@ -222,10 +232,13 @@ Public Class cls_DVBStream
             End If
 
             ' AcceptTcpClient blocks until a connection arrives. Each connection gets its own
-            ' thread, but the client field is overwritten, so only the newest connection receives
-            ' stream data. The loop ends only when the listener throws.
+            ' thread, but the client field is overwritten and the previous client closed, so only
+            ' the newest connection receives stream data. The loop ends only when the listener
+            ' throws.
             Do While True
-                client = serverSocket.AcceptTcpClient() ' wait for new connection
+                Dim newClient As TcpClient = serverSocket.AcceptTcpClient() ' wait for new connection
+                If client IsNot Nothing Then client.Close()
+                client = newClient
                 client.ReceiveTimeout = 500
 
                 Dim thread2 As New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf HandleClientComm)) With {.Priority = Threading.ThreadPriority.Lowest}
@@ -320,6 +333,7 @@ Public Class cls_DVBStream
             cnt_pk = 0
             sync_pos_start = -1
             ts_ready = False
+            bytesWrite = 188
 
             If StartStream1 Then
                 ' Any existing filter on Filter8192 is deleted first so a restart does not leave
@@ -537,7 +551,7 @@ Public Class cls_DVBStream
                         If RecordCloseFileFLAG Then
                             Try
                                 RecordCloseFileFLAG = False
-                                WriteTS(WData, WKCount)
+                                wFile.Write(WData, 0, WKCount)
                                 wFile.Flush()
                                 wFile.Close()
                                 D("wFile Flush & Dispose OK")
@@ -689,7 +703,7 @@ Public Class cls_DVBStream
                     If (payload(0) <> SYNC_BYTE) Then
                         sync_pos_start = -1
                     End If
-                    If (ts_ready = True) Then
+                    If (ts_ready = True And sync_pos_start >= 0) Then
                         WriteData(payload, bytesWrite)
                     End If
                     ' Moves i to the start of the next packet; the For loop adds the final 1.
@@ -747,7 +761,7 @@ Public Class cls_DVBStream
 
     Private Sub WriteTCP(ByVal Data() As Byte, ByVal len As Integer)
         Try
-            If TCPStreamFLAG And isTCPClientConnected AndAlso client.Client.Connected And clientStream.CanWrite Then
+            If TCPStreamFLAG And isTCPClientConnected AndAlso client.Client.Connected AndAlso clientStream.CanWrite Then
                 clientStream.Write(Data, 0, len)
             End If
         Catch ex As System.Net.Sockets.SocketException
