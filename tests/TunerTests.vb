@@ -126,6 +126,7 @@ Public Class TunerTests
         Dim port As Integer
         Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         free.Start() : port = CType(free.LocalEndpoint, Net.IPEndPoint).Port : free.Stop()
+        TS.Filter.Reset(cls_PIDFiltering.enumReset.ALL_AND_SET_FULLTS) ' the whole TS passes, as after a lock
         TS.TCPStreamFunc(True, port, 188 * 2) ' no client connects; the tuner feed is stopped so only these packets pass
         TS.StartStream(False)
         Try
