@@ -150,7 +150,6 @@ Public Module diseqc
         temp = temp Mod 16
         Dim siMinutos As String = oStringConverts.DecToBin(temp)
         siMinutos = Right("00000000" & siMinutos, 4)
-        Dim Siminu As Integer = oStringConverts.BinToDec(siMinutos)
 
         Dim siHorasFix As String = siMinutos & "0000"
         Dim XiHoras As Integer = oStringConverts.BinToDec(FuncOR(siHorasFix, sFraction))

@@ -122,7 +122,7 @@ Public Class fMultiSat
                 ' A profile is only started when the main scan is Idle or ScanDone. Otherwise that
                 ' ticked row is skipped on this pass.
                 If (BLScanStatus = BLScanStates.Idle Or BLScanStatus = BLScanStates.ScanDone) And (BLScanStatus <> BLScanStates.DiseqcScanning Or BLScanStatus <> BLScanStates.ReachNowPort) Then
-                    If Me.Invoke(Function(i As Integer) lstProfiles.Items(i).Checked, a) Then
+                    If Me.Invoke(Function() lstProfiles.Items(a).Checked) Then
                         work_BSControl.ReportProgress(0, a)
                         ' Gives the main window time to apply the profile selected by progress
                         ' code 0.

@@ -93,8 +93,10 @@ Public Class fPIDs
             TS.StartStream(True)
         End If
         If SD.SIGNAL.IsPIDFilterWorking Then
-            Me.Invoke(Sub() graphRF.GraphPane.Title.Text = "Gathering data. Please wait ...")
-            Me.Invoke(Sub() graphRF.Refresh())
+            Me.Invoke(Sub()
+                          graphRF.GraphPane.Title.Text = "Gathering data. Please wait ..."
+                          graphRF.Refresh()
+                      End Sub)
             Do While Not work_timer.CancellationPending
                 Threading.Thread.Sleep(100)
 
@@ -133,8 +135,10 @@ Public Class fPIDs
 
         Else
             TS.StatsFLAG = False
-            Me.Invoke(Sub() graphRF.GraphPane.Title.Text = "No data! Please lock a TP before use this feature!")
-            Me.Invoke(Sub() graphRF.Refresh())
+            Me.Invoke(Sub()
+                          graphRF.GraphPane.Title.Text = "No data! Please lock a TP before use this feature!"
+                          graphRF.Refresh()
+                      End Sub)
         End If
     End Sub
 

@@ -206,10 +206,10 @@ Public Module MOD_Tables
         Dim Path As String = "res\LNG_ISO639.txt"
         If File.Exists(Path) Then
             Using Reader As New StreamReader(Path)
-            While Reader.Peek <> -1
-                Dim Data() As String = Split(Reader.ReadLine, vbTab)
-                If Data(0) = i Then Return Data(1)
-            End While
+                While Reader.Peek <> -1
+                    Dim Data() As String = Split(Reader.ReadLine, vbTab)
+                    If Data(0) = i Then Return Data(1)
+                End While
             End Using
             Return i
         End If
@@ -304,16 +304,16 @@ Public Module MOD_Tables
         Dim Path As String = "res\CA_providers.txt"
         If File.Exists(Path) Then
             Using Reader As New StreamReader(Path)
-            While Reader.Peek <> -1
-                Dim Data() As String = Split(Reader.ReadLine, vbTab)
-                ' Substring(2, 4) skips a two-character prefix and reads the next four characters
-                ' as hex, so "0x0100" gives 256. Every line needs at least three columns and six
-                ' characters in the first two, or the parse throws and the exception reaches the
-                ' caller.
-                Dim Init As Integer = Convert.ToInt32(Data(0).Substring(2, 4), 16)
-                Dim Finit As Integer = Convert.ToInt32(Data(1).Substring(2, 4), 16)
-                If i >= Init And i <= Finit Then Return Data(2)
-            End While
+                While Reader.Peek <> -1
+                    Dim Data() As String = Split(Reader.ReadLine, vbTab)
+                    ' Substring(2, 4) skips a two-character prefix and reads the next four characters
+                    ' as hex, so "0x0100" gives 256. Every line needs at least three columns and six
+                    ' characters in the first two, or the parse throws and the exception reaches the
+                    ' caller.
+                    Dim Init As Integer = Convert.ToInt32(Data(0).Substring(2, 4), 16)
+                    Dim Finit As Integer = Convert.ToInt32(Data(1).Substring(2, 4), 16)
+                    If i >= Init And i <= Finit Then Return Data(2)
+                End While
             End Using
             Return "<no found>"
         Else
