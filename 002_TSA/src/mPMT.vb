@@ -55,16 +55,16 @@ Public Module mPMT
             '===========================================================================
             '============= PMT() , 188 bytes ===========================================
             '============= Document Program Map Table (PMT) =====< ISO/IEC 13818-1 >===
-            Dim A As Integer
+            Dim col As Integer
             Dim temp As String = String.Empty
             Dim cnt As Integer
             ' The dump reads 188 bytes, so a shorter buffer throws and the call returns -1. Each
             ' logged line holds 20 bytes.
             For cnt = 0 To 187
                 temp = temp & Convert.ToString(Data(cnt), 16).PadLeft(2, "0").ToUpper() & " "
-                A = A + 1
-                If A = 20 Then
-                    A = 0
+                col = col + 1
+                If col = 20 Then
+                    col = 0
                     temp = temp & vbCrLf
                 End If
             Next
@@ -108,7 +108,7 @@ Public Module mPMT
             Dim RC As Integer
             Do While X_base > 0
                 ReDim Preserve GetPMT(PMT_cnt).PES(ES_cnt)
-                GetPMT(PMT_cnt).PES(ES_cnt).ES_stream_type = CInt(Data(X_base))
+                GetPMT(PMT_cnt).PES(ES_cnt).ES_stream_type = Data(X_base)
                 GetPMT(PMT_cnt).PES(ES_cnt).ES_PID = (Data(X_base + 1) And &H1F) * 256 + Data(X_base + 2)
                 GetPMT(PMT_cnt).PES(ES_cnt).ES_info_length = (Data(X_base + 3) And &HF) * 256 + Data(X_base + 4)
                 D("======= Loop ======= Current index " & X_base, 2)
@@ -175,7 +175,7 @@ Public Module mPMT
         TAG = Data(X)
         D("TAG found: " & TAG, 3)
         Select Case TAG
-            Case 10
+            Case Tags.ISO_639_language_descriptor
                 '10  2    x    ISO_639_language_descriptor
                 Dim ISO As String
                 ISO = Chr(Data(X + 2)) & Chr(Data(X + 3)) & Chr(Data(X + 4))
@@ -188,14 +188,14 @@ Public Module mPMT
             ' The 22-bit rate counts units of 50 bytes per second. Subtracting &HC0 clears the two
             ' reserved top bits, which only holds when both are set. For example, C0 01 F4 gives
             ' 500 * 50 = 25000.
-            Case 14
+            Case Tags.Maximum_bitrate_descriptor
                 '  14  1    x    Maximum_bitrate_descriptor
                 ' Byte 3-5 Maximum bitrate code
                 Dim bitrate As Integer = ((Data(X + 2) - &HC0) * 256 * 256 + Data(X + 3) * 256 + Data(X + 4)) * 50
                 D("Maximum_bitrate_descriptor: " & bitrate & " bytes per second", 4)
                 GetPMT(PMT_cnt).PES(ES_cnt).descriptors.max_bitrate = bitrate
                 Return Data(X + 1)
-            Case 102
+            Case Tags.data_broadcast_id_descriptor
                 D("data", 4)
                 Return Data(X + 1)
             Case Else

@@ -234,7 +234,7 @@ Public Module mSDT
         D("TAG: " & TAG, 3)
         Select Case TAG
 
-            Case 72
+            Case Tags.service_descriptor
                 ' Tag -> 72 = service_descriptor
                 D("<TAG found: " & TAG & " = " & System.Enum.GetName(GetType(Tags), TAG) & ">", 3)
                 GetSDT.services(GetSDT.sdt_cnt).service_descriptor.descriptor_length = Data(X + 1)
@@ -274,7 +274,7 @@ Public Module mSDT
                 Return Data(X + 1)
 
                 ' 0x64 = 100
-            Case 100
+            Case Tags.data_broadcast_descriptor
                 ' Tag -> 100 = data_broadcast_descriptor
                 D("<TAG found: " & TAG & " = " & System.Enum.GetName(GetType(Tags), TAG) & ">", 3)
                 GetSDT.services(GetSDT.sdt_cnt).data_broadcast_descriptor.descriptor_length = Data(X + 1)
