@@ -77,16 +77,6 @@ Public Module mSDT
                 '' Debug stuff
                 ''
                 D("====== Services loop ====== (X=" & X & ") SDT_cnt=" & GetSDT.sdt_cnt, 2)
-                Dim temp As String = String.Empty
-                Dim i, c As Integer
-                For i = X To Math.Min(X + 1000, Data.Length - 1)
-                    temp = temp & Convert.ToString(Data(i), 16).PadLeft(2, "0") & " "
-                    c = c + 1
-                    If c = 50 Then
-                        c = 0
-                        temp = temp & vbCrLf
-                    End If
-                Next
 
                 '' Actual code
                 ''
