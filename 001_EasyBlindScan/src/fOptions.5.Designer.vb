@@ -1,4 +1,0 @@
-Partial Class fOptions
-    Inherits System.Windows.Forms.Form
-
-End Class
