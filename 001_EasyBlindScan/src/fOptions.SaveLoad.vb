@@ -1,4 +1,4 @@
-Imports IniFile
+Imports EasyBlindScan.IniFile
 Imports System.IO
 
 Partial Public Class fOptions

@@ -1,5 +1,5 @@
-Imports IniFileCs
-Imports TSA.Library
+Imports EasyBlindScan.IniFile
+Imports TSAnalyzer
 Partial Public Class fOptions
     Inherits System.Windows.Forms.Form
 
