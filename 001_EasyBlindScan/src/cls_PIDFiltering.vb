@@ -21,17 +21,16 @@ Public Class cls_PIDFiltering
     Private avg_arr(RO.FULL_TS_PID + 1) As ArrayList
     Private tempo As New Stopwatch
     Private espera As Integer = 4050
-    Private bitrate_8192 As Long
+    Private fullts_packets As Long
     Private th_filter As New Threading.Thread(Sub(a) FillFilterData(a))
     Private array_ready As Boolean = False
 
-    'NEW
     Dim measure_seconds As Integer = 2
-    Dim tempo1 As New stopwatch
+    Dim measure_timer As New stopwatch
     ''' <summary>
     ''' Last continuity counter seen per PID, or -1 when there is no reference yet.
     ''' </summary>
-    Dim missing_pk_pos(RO.FULL_TS_PID) As Short
+    Dim last_cc(RO.FULL_TS_PID) As Short
     Private header_array As New List(Of header)
 
     Public Sub New()
@@ -165,8 +164,8 @@ Public Class cls_PIDFiltering
 
             ' -1 makes the next packet on each PID re-seed its counter instead of being counted as
             ' a gap.
-            For i = 0 To missing_pk_pos.Length - 1
-                missing_pk_pos(i) = -1
+            For i = 0 To last_cc.Length - 1
+                last_cc(i) = -1
             Next
             For Each Flt As PID_Manager In PIDFilter_List
                 Flt.nPackets = 0
@@ -199,25 +198,25 @@ Public Class cls_PIDFiltering
         If espera <= tempo.ElapsedMilliseconds Then
             ' Packets per 4 s, e.g. 1000 packets gives 1000*188/4*8 = 376,000 bit/s. The window
             ' itself is espera, 4050 ms.
-            Dim bitrate As Double = (bitrate_8192 * 188) / 4 * 8
+            Dim bitrate As Double = (fullts_packets * 188) / 4 * 8
             PIDFilter_List(RO.FULL_TS_PID).Activity = If(bitrate > 0, True, False)
             PIDFilter_List(RO.FULL_TS_PID).BitRate = bitrate
             PIDFilter_List(RO.FULL_TS_PID).Info = "FullTS"
             PIDFilter_List(RO.FULL_TS_PID).PID = RO.FULL_TS_PID
-            bitrate_8192 = 0
+            fullts_packets = 0
 
             For Each pidselected In PIDFilter_List
                 If pidselected.PID <> RO.FULL_TS_PID Then
 
                     Dim i_bitrate As Double = (paquetes(pidselected.PID) * 188 / 4) * 8
                     avg_arr(pidselected.PID).Add(i_bitrate)
-                    Dim rfr As UInteger = 0
+                    Dim samples As UInteger = 0
                     Dim sum As Double = 0
                     For Each i As Object In avg_arr(pidselected.PID)
-                        rfr += 1
+                        samples += 1
                         sum += i
                     Next
-                    pidselected.BitRate = sum / rfr
+                    pidselected.BitRate = sum / samples
                     pidselected.Activity = If(pidselected.BitRate > 0, True, False)
 
                     ' Moving average: once 9 samples are held, the oldest 4 are dropped, leaving
@@ -232,7 +231,7 @@ Public Class cls_PIDFiltering
             tempo.Restart()
         Else
             paquetes(header.PID) += 1
-            bitrate_8192 += 1
+            fullts_packets += 1
         End If
     End Sub
 
@@ -305,7 +304,7 @@ Public Class cls_PIDFiltering
     ''' </summary>
     Private Sub DataHandling()
         Try
-            tempo1.Restart()
+            measure_timer.Restart()
 
             For Each header In header_array
                 If header.sync_byte And Not header.transport_error_indicator Then
@@ -320,16 +319,16 @@ Public Class cls_PIDFiltering
                     PIDFilter_List(header.PID).nPackets += 1
 
                     'cc
-                    If missing_pk_pos(header.PID) = -1 Or header.PID = 8191 Or ((missing_pk_pos(header.PID) + 1) Mod 16) = header.continuity_counter Then
-                        missing_pk_pos(header.PID) = header.continuity_counter
+                    If last_cc(header.PID) = -1 Or header.PID = 8191 Or ((last_cc(header.PID) + 1) Mod 16) = header.continuity_counter Then
+                        last_cc(header.PID) = header.continuity_counter
                     Else
                         ' A repeat of the last counter is taken as a duplicate and not counted.
                         ' Any other value counts one gap however many packets were skipped. The
                         ' reference is then set to -1 so the next packet re-seeds it.
-                        If missing_pk_pos(header.PID) <> header.continuity_counter Then
+                        If last_cc(header.PID) <> header.continuity_counter Then
                             PIDFilter_List(header.PID).nMissingPackets += 1
                             CC_Counter += 1
-                            missing_pk_pos(header.PID) = -1
+                            last_cc(header.PID) = -1
                         End If
                     End If
                 Else
@@ -341,13 +340,12 @@ Public Class cls_PIDFiltering
                 If header.sync_byte And header.transport_error_indicator Then TEI_Counter += 1
             Next
 
-            For Each packat In PIDFilter_List
+            For Each pid_entry In PIDFilter_List
                 ' Bits per second over the window, e.g. 500 packets in 2 s gives 500*188/2*8 =
                 ' 376,000. A window closes only when a packet arrives, so it can run longer than
                 ' measure_seconds while the divisor stays fixed.
-                Dim bitrate As Double = ((paquetes(packat.PID) * 188 / measure_seconds) * 8)
-                packat.BitRate = bitrate
-                packat.Activity = If(packat.BitRate > 0, True, False)
+                pid_entry.BitRate = ((paquetes(pid_entry.PID) * 188 / measure_seconds) * 8)
+                pid_entry.Activity = If(pid_entry.BitRate > 0, True, False)
             Next
 
             ' The total counts every buffered header, including sync-error and TEI packets that
@@ -372,13 +370,13 @@ Public Class cls_PIDFiltering
     ''' </summary>
     Public Function Work(TSPacket() As Byte, packet_len As Integer) As Boolean
         Try
-            If Not tempo1.IsRunning Then tempo1.Start()
+            If Not measure_timer.IsRunning Then measure_timer.Start()
             Dim header As header = TSA.TS_HEADER(TSPacket, True)
 
             header_array.Add(header)
             ' The window is processed on the caller's thread, inside the call that crosses the
             ' time limit.
-            If tempo1.ElapsedMilliseconds >= measure_seconds * 1000 Then
+            If measure_timer.ElapsedMilliseconds >= measure_seconds * 1000 Then
                 DataHandling()
             End If
 
@@ -403,17 +401,17 @@ Public Class cls_PIDFiltering
     ''' runs any pending stats reset.
     ''' </summary>
     Private Sub BackgroundTSwork()
-        Dim nReg As Integer = 500
+        Dim poll_interval As Integer = 500
         Dim nDefaultReset As Integer = 1000
         Dim NewSpeed As Long
 
         Try
             While True
                 NewSpeed = 0
-                For Each pidlist In PIDFilter_List
+                For Each pid_entry In PIDFilter_List
                     ' Output speed sums every flagged entry, including the full-TS entry while
                     ' pass-through is on. The sum is truncated to Long.
-                    If pidlist.Filter Then NewSpeed += pidlist.BitRate
+                    If pid_entry.Filter Then NewSpeed += pid_entry.BitRate
                 Next
                 ' Signal counts as present only while the last window saw packets and was stamped
                 ' within the 3 units checked here. Otherwise speeds drop to zero.
@@ -447,8 +445,8 @@ Public Class cls_PIDFiltering
                     End If
                 End If
 
-                Threading.Thread.Sleep(nReg)
-                D("BackgroundTSwork -> Sleep timing: " & nReg & ", curr_sr: " & SD.MANUALTUNER.CurrentSR, CType(8, DebugType), 0)
+                Threading.Thread.Sleep(poll_interval)
+                D("BackgroundTSwork -> Sleep timing: " & poll_interval & ", curr_sr: " & SD.MANUALTUNER.CurrentSR, CType(8, DebugType), 0)
             End While
         Catch ex As Exception
             D(ex.Message, DebugType.ShowError, 0)
