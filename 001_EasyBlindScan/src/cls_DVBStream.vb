@@ -241,12 +241,12 @@ Public Class cls_DVBStream
                 client = newClient
                 client.ReceiveTimeout = 500
 
-                Dim thread2 As New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf HandleClientComm)) With {.Priority = Threading.ThreadPriority.Lowest}
-                thread2.Start(client)
+                Dim clientThread As New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf HandleClientComm)) With {.Priority = Threading.ThreadPriority.Lowest}
+                clientThread.Start(client)
 
-                Dim remoteEndPoint As IPEndPoint = client.Client.LocalEndPoint
-                If Not remoteEndPoint Is Nothing Then
-                    D("TCP connection: " & remoteEndPoint.Address.ToString() & ":" & remoteEndPoint.Port)
+                Dim localEndPoint As IPEndPoint = client.Client.LocalEndPoint
+                If Not localEndPoint Is Nothing Then
+                    D("TCP connection: " & localEndPoint.Address.ToString() & ":" & localEndPoint.Port)
                 Else
                     isTCPClientConnected = False
                 End If
@@ -293,10 +293,10 @@ Public Class cls_DVBStream
 
                 If clientStream.CanWrite Then
                     Dim encoder As New ASCIIEncoding()
-                    Dim msg3 As String = "HTTP/1.0 200 OK" & vbCrLf & "Content-type: application/octet-stream" & vbCrLf & "Cache-Control: no-cache" & vbCrLf & vbCrLf
-                    Dim buffer2 As Byte() = encoder.GetBytes(msg3)
-                    clientStream.Write(buffer2, 0, buffer2.Length)
-                    D("Data sent to client: " & vbCrLf & msg3, , 2)
+                    Dim httpHeader As String = "HTTP/1.0 200 OK" & vbCrLf & "Content-type: application/octet-stream" & vbCrLf & "Cache-Control: no-cache" & vbCrLf & vbCrLf
+                    Dim headerBytes As Byte() = encoder.GetBytes(httpHeader)
+                    clientStream.Write(headerBytes, 0, headerBytes.Length)
+                    D("Data sent to client: " & vbCrLf & httpHeader, , 2)
                 End If
             Loop While bytesRead < 0
 
@@ -324,9 +324,9 @@ Public Class cls_DVBStream
     ''' so a new stream locks afresh. Returns False when the filter call fails or an exception
     ''' occurs.
     ''' </summary>
-    Function StartStream(ByVal StartStream1 As Boolean) As Boolean
+    Function StartStream(ByVal start As Boolean) As Boolean
         Try
-            D(StartStream1)
+            D(start)
             PKCount = 0
             ReDim WData(1880)
             WKCount = 0
@@ -335,7 +335,7 @@ Public Class cls_DVBStream
             ts_ready = False
             bytesWrite = 188
 
-            If StartStream1 Then
+            If start Then
                 ' Any existing filter on Filter8192 is deleted first so a restart does not leave
                 ' an old one attached.
                 D("DelFilter: " & DelFilter(Filter8192) & " (" & Filter8192 & ")")
@@ -359,7 +359,7 @@ Public Class cls_DVBStream
 
             If (DelFilter(Filter8192)) Then
                 D("DelFilter OK: " & Filter8192)
-                StreamSize = -1
+                StreamSize = StreamSizeMsg.Stopped
                 SD.SIGNAL.IsSetPIDFilter = False
                 Return True
             End If
@@ -380,7 +380,7 @@ Public Class cls_DVBStream
 
         If (DelFilter(Filter8192)) Then
             D("DelFilter OK: " & Filter8192)
-            StreamSize = -1
+            StreamSize = StreamSizeMsg.Stopped
         Else
             D("DelFilter Failed: " & Filter8192, DebugType.ShowError)
         End If
@@ -456,7 +456,7 @@ Public Class cls_DVBStream
             chunk_pos = 0
             Do While chunk_pos <= totalLen
                 If chunk_pos = Len Then Exit Do
-                Array.ConstrainedCopy(Data, chunk_pos, TSPacket, 0, 188)
+                Array.ConstrainedCopy(Data, chunk_pos, TSPacket, 0, TS_Packet_Len)
                 ' fPIDs' per-PID packet and scrambled counts.
                 Dim stats() As mod_VARS.PID_STATS_STRC = MyPIDS_Stats
                 If StatsFLAG AndAlso stats IsNot Nothing Then
@@ -465,7 +465,7 @@ Public Class cls_DVBStream
                     If (TSPacket(3) And &HC0) <> 0 Then stats(pid).enc += 1
                 End If
 
-                If Filter.Work(TSPacket, 188) Then
+                If Filter.Work(TSPacket, TS_Packet_Len) Then
                     ' StreamSize counts only packets that pass Filter.
                     StreamSize += TS_Packet_Len
                     SD.SIGNAL.IsSyncTS = TSA.IsSyncTS(TSPacket)
@@ -479,7 +479,7 @@ Public Class cls_DVBStream
                             If buffer_pos_udp = buffer_size_udp Then
                                 buffer_pos_udp = 0
                             End If
-                            Buffer.BlockCopy(Data, chunk_pos, TSChunk_udp, buffer_pos_udp, 188)
+                            Buffer.BlockCopy(Data, chunk_pos, TSChunk_udp, buffer_pos_udp, TS_Packet_Len)
                             buffer_pos_udp += TS_Packet_Len
 
                             If buffer_pos_udp = buffer_size_udp Then
@@ -497,7 +497,7 @@ Public Class cls_DVBStream
                             If buffer_pos_tcp = buffer_size_tcp Then
                                 buffer_pos_tcp = 0
                             End If
-                            Buffer.BlockCopy(Data, chunk_pos, TSChunk_tcp, buffer_pos_tcp, 188)
+                            Buffer.BlockCopy(Data, chunk_pos, TSChunk_tcp, buffer_pos_tcp, TS_Packet_Len)
                             buffer_pos_tcp += TS_Packet_Len
                             If buffer_pos_tcp = buffer_size_tcp Then
                                 WriteTCP(TSChunk_tcp, buffer_size_tcp)
@@ -516,7 +516,7 @@ Public Class cls_DVBStream
 
                     If DirectStreamFLAG Then
                         Try
-                            WriteStream(TSPacket, 188)
+                            WriteStream(TSPacket, TS_Packet_Len)
                         Catch ex As Exception
                             buffer_pos_tcp = 0
                             D("VLC Direct Stream crash: " & ex.Message & " " & ex.StackTrace, DebugType.ShowError)
@@ -538,7 +538,7 @@ Public Class cls_DVBStream
                     ' number of file writes.
                     If RecordFLAG Then
                         RecPackets += 1
-                        Buffer.BlockCopy(TSPacket, 0, WData, WKCount, 188)
+                        Buffer.BlockCopy(TSPacket, 0, WData, WKCount, TS_Packet_Len)
                         WKCount += 188
                         If WKCount = 1880 Then
                             WriteTS(WData, WKCount)
@@ -602,9 +602,8 @@ Public Class cls_DVBStream
 
     Private Sub FilterPID_ORIGINAL(ByVal Data() As Byte, ByVal len As Integer)
         Try
-            Dim ul As Integer = len
             Dim i As Integer
-            For i = 0 To ul
+            For i = 0 To len
                 If (Data(i) = SYNC_BYTE And len = 188) Then
                     WriteData(Data, len)
                     i = i + 188
@@ -660,9 +659,8 @@ Public Class cls_DVBStream
                 Exit Sub
             End If
 
-            Dim ul As Integer = len
             Dim i As Integer
-            For i = 0 To ul
+            For i = 0 To len
                 ' The strict < keeps Data(i + 188) inside the len bytes copied from the receiver.
                 If (i + 188) < len Then
                     If (Data(i) = SYNC_BYTE And Data(i + 188) = SYNC_BYTE And sync_pos_start = -1) Then
@@ -825,15 +823,12 @@ Public Class cls_DVBStream
 
     Private Function StrToByteArray(ByVal text As String) As Byte()
         Dim encoding As UTF8Encoding = New UTF8Encoding()
-        Dim bytes As Byte()
-        bytes = encoding.GetBytes(text)
-        Return bytes
+        Return encoding.GetBytes(text)
     End Function
 
     Private Function BytesToString(ByVal data() As Byte) As String
         Dim encoding As UTF8Encoding = New UTF8Encoding()
-        Dim str As String = encoding.GetString(data)
-        Return str
+        Return encoding.GetString(data)
     End Function
 
 End Class
