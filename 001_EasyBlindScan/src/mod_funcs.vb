@@ -164,7 +164,6 @@ Module mod_funcs
     ''' The first country and city match wins. Lat and Lon stay untouched when False is returned.
     ''' </summary>
     Function GetCoordenates(ByVal Current_Country As String, ByVal Current_City As String, ByRef Lat As String, ByRef Lon As String) As Boolean
-        Dim Cities As New ArrayList()
         Dim oCity As New ArrayList
         For Each oCity In CityList_Arr
             If oCity(0) = Current_Country Then
@@ -269,7 +268,7 @@ Module mod_funcs
             req.UserAgent = UserAgent
             req.KeepAlive = False
             req.CachePolicy = New System.Net.Cache.HttpRequestCachePolicy(Net.Cache.HttpRequestCacheLevel.NoCacheNoStore)
-            StatusCode = 404
+            StatusCode = HttpStatusCode.NotFound
             StatusMsg = "Error 404*"
             Using http_Response As Net.HttpWebResponse = DirectCast(req.GetResponse(), Net.HttpWebResponse)
                 StatusCode = http_Response.StatusCode
@@ -470,8 +469,7 @@ Module mod_funcs
                     ' the body, so a compact '[{"a":1}]' is taken whole.
                     Dim ini As Integer = Math.Max(JSON_Result.IndexOf("{") - 2, 0)
                     Dim fin As Integer = Math.Min(JSON_Result.LastIndexOf("}") + 3, JSON_Result.Length)
-                    Dim rootobject As Newtonsoft.Json.Linq.JArray = Newtonsoft.Json.Linq.JArray.Parse(JSON_Result.Substring(ini, fin - ini))
-                    ArrJson = rootobject
+                    ArrJson = Newtonsoft.Json.Linq.JArray.Parse(JSON_Result.Substring(ini, fin - ini))
                     Return True
                 Catch ex As Exception
                     err = "JSON_PARSE_ERROR"
@@ -515,7 +513,6 @@ Module mod_funcs
             content.AppendLine("Content-Type: application/octet-stream")
             content.AppendLine()
             D(vbCrLf & content.ToString, , 0)
-            Dim utf8 = New System.Text.UTF8Encoding()
             Dim formDataBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(content.ToString())
             Dim endBoundaryBytes As Byte() = System.Text.Encoding.ASCII.GetBytes(vbCrLf & "--" & boundary & "--" & vbCrLf)
             Dim req As Net.HttpWebRequest = System.Net.WebRequest.Create(TARGET_URL)
@@ -655,7 +652,7 @@ Module mod_funcs
             req.UserAgent = UserAgent
             req.KeepAlive = False
             req.CachePolicy = New System.Net.Cache.HttpRequestCachePolicy(Net.Cache.HttpRequestCacheLevel.NoCacheNoStore)
-            StatusCode = 404
+            StatusCode = HttpStatusCode.NotFound
             StatusMsg = "Error 404*"
             Using http_Response As Net.HttpWebResponse = DirectCast(req.GetResponse(), Net.HttpWebResponse)
                 StatusCode = http_Response.StatusCode
