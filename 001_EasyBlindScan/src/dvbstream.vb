@@ -22,7 +22,7 @@ Public Class DVBStream
     Dim dvbCallBackFunc As MainDLL.CallBackPID = AddressOf CBStream
 
     'Recording
-    Private fileReader As System.IO.FileStream
+    Private recFileStream As System.IO.FileStream
     Public RecordFLAG As Boolean
     Public UDPStreamFLAG As Boolean
     Public CopyMemFLAG As Boolean
@@ -56,8 +56,8 @@ Public Class DVBStream
 #Region "STREAM MANAGER"
 
     Private Function CBPID(ByVal ptr As Integer, ByVal ptrSizeCmd As Integer) As Boolean
-        Dim bTech() As Byte = New Byte(188) {}
-        Marshal.Copy(ptr, bTech, 0, 188)
+        Dim packet() As Byte = New Byte(188) {}
+        Marshal.Copy(ptr, packet, 0, 188)
         Return True
     End Function
 
@@ -74,11 +74,11 @@ Public Class DVBStream
                 RecPackets = 0 ' Reset the number of packets record.
 
                 If Not KeepFile Then ' Default to create a new file
-                    fileReader = New System.IO.FileStream(RecFile, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1, True)
+                    recFileStream = New System.IO.FileStream(RecFile, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1, True)
                 Else ' We want  to keep the file, 
                     ' OpenOrCreate keeps existing content, and WriteTS seeks to the end, so new
                     ' packets are appended. Create above truncates.
-                    fileReader = New System.IO.FileStream(RecFile, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1, True)
+                    recFileStream = New System.IO.FileStream(RecFile, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1, True)
                 End If
 
                 RecordFLAG = Record ' Enable recording
@@ -90,7 +90,7 @@ Public Class DVBStream
                 RecordFLAG = Record
                 System.Threading.Thread.Sleep(100)
                 WriteTS(RecFile, bTSr)
-                fileReader.Close() ' Close the file linked to fileReader.
+                recFileStream.Close() ' Close the file linked to recFileStream.
                 ' Stopping without KeepFile deletes the recording.
                 If Not KeepFile Then IO.File.Delete(RecFile)
             End If
@@ -161,7 +161,7 @@ Public Class DVBStream
             If DelFilter(Filter8192) Then
                 LogMsg("DelFilter OK: " & Filter8192)
                 IsEnabled = False
-                StreamSize = -1
+                StreamSize = StreamSizeMsg.Stopped
                 SignalData.IsSetPIDFilter = False
             Else
                 LogMsg("DelFilter Failed: " & Filter8192, LogType.ERR)
@@ -177,7 +177,7 @@ Public Class DVBStream
         End If
         If DelFilter(Filter8192) Then
             LogMsg("DelFilter OK: " & Filter8192)
-            StreamSize = -1
+            StreamSize = StreamSizeMsg.Stopped
         Else
             LogMsg("DelFilter Failed: " & Filter8192, LogType.ERR)
         End If
@@ -186,14 +186,14 @@ Public Class DVBStream
     'CallBack for whole stream
     Private Function CBStream(ByVal ptr As IntPtr, ByVal ptrSizeCmd As Integer) As Boolean
         Try
-            Dim bTech() As Byte = New Byte(188) {}
+            Dim packet() As Byte = New Byte(188) {}
             Dim t_pid As Integer
             IsEnabled = True
             If UDPStreamFLAG Then
 
 
-                Marshal.Copy(ptr, bTech, 0, 188)
-                Array.ConstrainedCopy(bTech, 0, bTS, bTSlen, 188)
+                Marshal.Copy(ptr, packet, 0, 188)
+                Array.ConstrainedCopy(packet, 0, bTS, bTSlen, 188)
                 bTSlen += 188
                 ' 65424 is 348 packets of 188 bytes, so a full buffer always ends on a packet
                 ' boundary.
@@ -209,14 +209,14 @@ Public Class DVBStream
             End If
 
             If RecordFLAG Then
-                Marshal.Copy(ptr, bTech, 0, 188)
+                Marshal.Copy(ptr, packet, 0, 188)
                 ' The PID is the 13 bits after the flag bits: the low 5 bits of byte 1 times 256,
                 ' plus byte 2. For example, bytes &H40, &H11 give 17. The range is 0 to 8191.
-                t_pid = (CInt(bTech(1)) And &H1F) * 256 + bTech(2)
+                t_pid = (packet(1) And &H1F) * 256 + packet(2)
                 ' 8192 lies outside every real PID, so it means record every packet unfiltered.
                 If RecPID = 8192 Then
                     RecPackets += 1
-                    Array.ConstrainedCopy(bTech, 0, bTSr, bTSrlen, 188)
+                    Array.ConstrainedCopy(packet, 0, bTSr, bTSrlen, 188)
                     bTSrlen += 188
                     ' 9400 is 50 packets of 188 bytes.
                     If bTSrlen >= 9400 Then
@@ -226,7 +226,7 @@ Public Class DVBStream
                     End If
                 ElseIf t_pid = RecPID Then
                     RecPackets += 1
-                    Array.ConstrainedCopy(bTech, 0, bTSr, bTSrlen, 188)
+                    Array.ConstrainedCopy(packet, 0, bTSr, bTSrlen, 188)
                     bTSrlen += 188
                     If bTSrlen >= 9400 Then
                         StreamSize += bTSrlen
@@ -239,36 +239,36 @@ Public Class DVBStream
             ' GET SDT STATIC COPY MEM PTR
 
             If CopyMemFLAG = True Then
-                Marshal.Copy(ptr, bTech, 0, 188)
+                Marshal.Copy(ptr, packet, 0, 188)
 
                 ' Si recibimos el PID correcto
-                t_pid = (CInt(bTech(1)) And &H1F) * 256 + bTech(2)
+                t_pid = (packet(1) And &H1F) * 256 + packet(2)
                 ' PID 17 carries the DVB SDT. A section that starts here is copied whole, header
                 ' included, at offset 0. Later packets append only their 184 payload bytes after
                 ' it.
                 If t_pid = 17 Then
 
-                    Dim Payload_unit_start_indicatior As Integer = (CInt(bTech(1)) And &H40) ' MPEG2 1 start
+                    Dim Payload_unit_start_indicatior As Integer = (packet(1) And &H40) ' MPEG2 1 start
 
                     If Payload_unit_start_indicatior = 64 Then
                         Try
-                            Array.ConstrainedCopy(bTech, 0, t_sdt, 0, 188)
+                            Array.ConstrainedCopy(packet, 0, t_sdt, 0, 188)
 
                             ' A last byte of &HFF is stuffing, taken to mean the section ended
                             ' inside this packet, so it is decoded now.
-                            If bTech(187) = 255 Then
+                            If packet(187) = 255 Then
 
 
-                                Dim Spdt0 As DVBParser.DVBParser.SDT = Nothing
+                                Dim parsedSdt As DVBParser.DVBParser.SDT = Nothing
 
-                                Spdt0 = sdtParser.Decode_SDT(t_sdt)
+                                parsedSdt = sdtParser.Decode_SDT(t_sdt)
 
                                 LogMsg("v1 ============= SDT Count: " & lSDTlen)
 
-                                LogMsg("SDT Version: " & Spdt0.Version_Number)
+                                LogMsg("SDT Version: " & parsedSdt.Version_Number)
 
-                                For i As Integer = 0 To Spdt0.Services.Count - 1
-                                    LogMsg("SDT> " & Spdt0.Services(i))
+                                For i As Integer = 0 To parsedSdt.Services.Count - 1
+                                    LogMsg("SDT> " & parsedSdt.Services(i))
                                 Next
 
 
@@ -288,23 +288,23 @@ Public Class DVBStream
                             ' Each continuation lands at lSDTlen. Past the 20001 bytes of t_sdt
                             ' the copy throws, and the inner Catch logs it without stopping the
                             ' stream.
-                            Array.ConstrainedCopy(bTech, 4, t_sdt, lSDTlen, 184)
+                            Array.ConstrainedCopy(packet, 4, t_sdt, lSDTlen, 184)
 
-                            If bTech(187) = 255 Then
+                            If packet(187) = 255 Then
 
 
-                                Dim Spdt As DVBParser.DVBParser.SDT = Nothing
+                                Dim parsedSdt As DVBParser.DVBParser.SDT = Nothing
 
-                                Spdt = sdtParser.Decode_SDT(t_sdt)
+                                parsedSdt = sdtParser.Decode_SDT(t_sdt)
 
                                 LogMsg("v2 ============= SDT Count: " & lSDTlen)
 
-                                LogMsg("SDT Version: " & Spdt.Version_Number)
+                                LogMsg("SDT Version: " & parsedSdt.Version_Number)
 
-                                LogMsg("SDT Section Lenght: " & Spdt.Section_length)
+                                LogMsg("SDT Section Lenght: " & parsedSdt.Section_length)
 
-                                For i As Integer = 0 To Spdt.Services.Count - 1
-                                    LogMsg("SDT> " & Spdt.Services(i))
+                                For i As Integer = 0 To parsedSdt.Services.Count - 1
+                                    LogMsg("SDT> " & parsedSdt.Services(i))
                                 Next
 
 
@@ -325,8 +325,8 @@ Public Class DVBStream
             End If
 
             If StatsFLAG Then
-                Marshal.Copy(ptr, bTech, 0, 188)
-                t_pid = (CInt(bTech(1)) And &H1F) * 256 + bTech(2)
+                Marshal.Copy(ptr, packet, 0, 188)
+                t_pid = (packet(1) And &H1F) * 256 + packet(2)
                 ' int_se has 8193 slots, enough for every 13-bit PID value.
                 int_se(t_pid) += 1
             End If
@@ -358,10 +358,10 @@ Public Class DVBStream
     ''' <summary>
     ''' Writes bTSrlen bytes from p, not p.Length, so callers must call it before resetting bTSrlen.
     ''' </summary>
-    Public Sub WriteTS(ByVal a As String, ByVal p() As Byte)
+    Public Sub WriteTS(ByVal filePath As String, ByVal p() As Byte)
         Try
-            fileReader.Seek(0, IO.SeekOrigin.End)
-            fileReader.Write(p, 0, bTSrlen)
+            recFileStream.Seek(0, IO.SeekOrigin.End)
+            recFileStream.Write(p, 0, bTSrlen)
         Catch ex As IO.IOException
             RecordFLAG = False
             LogMsg(ex.Message, LogType.ERR)
@@ -426,11 +426,11 @@ Public Class RemoteControl
     Private Function CBRc(ByVal rc_cmd As Integer, ByVal rc_len As Integer) As Boolean
         SyncLock ObjLock1
             Try
-                Dim bTech() As Byte = New Byte(2) {}
-                Marshal.Copy(rc_cmd, bTech, 0, 2)
-                Debug.Print(bTech(0))
-                Debug.Print(bTech(1))
-                Debug.Print(bTech(2))
+                Dim packet() As Byte = New Byte(2) {}
+                Marshal.Copy(rc_cmd, packet, 0, 2)
+                Debug.Print(packet(0))
+                Debug.Print(packet(1))
+                Debug.Print(packet(2))
                 Debug.Print("CMD: " & rc_cmd & ", LEN: " & rc_len)
             Catch ex As Exception
                 Debug.Print(ex.Message)
