@@ -114,18 +114,16 @@ Public Module diseqc
             Return 1
         End If
         Dim result As Byte() = New byte(4) {}
-        result(0) = &HE0            '/* framing byte: Command from Master to all Slaves, no reply required */
+        result(0) = diseqc_framing.DISEQC_FRAMING_MASTER_NOREPLY            '/* framing byte: Command from Master to all Slaves, no reply required */
         result(1) = &H31            '/* address byte: Positioner - Any Type */
         result(2) = &H6E            '/* command byte: Drive Motor - East/West switch */
-        Dim temp As Integer = Fix(angle)
+        Dim wholeDegrees As Integer = Fix(angle)
         Dim anglef As Integer = 0
-        anglef = CInt(((System.Math.Abs(angle - temp) * 16.0) + 0.9))
-        Dim frx As Decimal = 0
+        anglef = CInt(((System.Math.Abs(angle - wholeDegrees) * 16.0) + 0.9))
         Dim oStringConverts As New StringConverts
         Dim sFraction As String = oStringConverts.DecToBin(anglef)
         ' Keeps the last four binary digits, so only the low nibble survives.
         sFraction = Right("00000000" & sFraction, 4)
-        frx = oStringConverts.BinToDec(sFraction)
         ' /* motor control data byte */
         If angle < 0 Then
             If Not trick Then
@@ -137,23 +135,21 @@ Public Module diseqc
             result(3) = 224
 
         End If
-        temp = Math.Abs(temp)
-        Dim sHours As String = oStringConverts.DecToBin(temp \ 16)
-        sHours = Right("00000000" & sHours, 4)
-        Dim xHoras As Long = oStringConverts.BinToDec(sHours)
+        wholeDegrees = Math.Abs(wholeDegrees)
+        Dim sDegreesHigh As String = oStringConverts.DecToBin(wholeDegrees \ 16)
+        sDegreesHigh = Right("00000000" & sDegreesHigh, 4)
 
 
-        result(3) = result(3) Or oStringConverts.BinToDec(sHours)
+        result(3) = result(3) Or oStringConverts.BinToDec(sDegreesHigh)
 
         '* motor control data byte */
 
-        temp = temp Mod 16
-        Dim siMinutos As String = oStringConverts.DecToBin(temp)
-        siMinutos = Right("00000000" & siMinutos, 4)
+        wholeDegrees = wholeDegrees Mod 16
+        Dim sDegreesLow As String = oStringConverts.DecToBin(wholeDegrees)
+        sDegreesLow = Right("00000000" & sDegreesLow, 4)
 
-        Dim siHorasFix As String = siMinutos & "0000"
-        Dim XiHoras As Integer = oStringConverts.BinToDec(FuncOR(siHorasFix, sFraction))
-        result(4) = XiHoras
+        Dim sDegreesLowShifted As String = sDegreesLow & "0000"
+        result(4) = oStringConverts.BinToDec(FuncOR(sDegreesLowShifted, sFraction))
         cmd = result
         Return 0
 
@@ -176,21 +172,21 @@ Public Module diseqc
         Dim command3 As Byte = 0
         Dim command4 As Byte = 0
 
-        Dim X As Integer = 0
-        Dim A As Integer = 0
+        Dim sixteenths As Integer = 0
+        Dim degrees As Integer = 0
 
-        command0 = 224 '0xE0;
+        command0 = diseqc_framing.DISEQC_FRAMING_MASTER_NOREPLY '0xE0;
         command1 = 49 '0x31;
         command2 = 110 '0x6E;
 
         ' Fix truncates toward zero, so for a negative angle the fraction is measured from the
         ' whole degrees toward the angle, as for a positive one.
-        A = Fix(angle)
-        X = Int(((Math.Abs(angle - A) * 16) + 0.9))
+        degrees = Fix(angle)
+        sixteenths = Int(((Math.Abs(angle - degrees) * 16) + 0.9))
 
 
         ' A fraction of 0.95 or more gives 16, which the mask turns into 0.
-        X = X And &HF
+        sixteenths = sixteenths And &HF
 
 
         If (angle < 0) Then
@@ -203,14 +199,14 @@ Public Module diseqc
             command3 = &HE0
 
         End If
-        A = Math.Abs(A)
-        ' And binds tighter than Or, so only the low nibble of A \ 16 is merged into the direction
-        ' nibble.
-        command3 = CByte(command3 Or (A \ 16) And &HF)
-        A = A Mod 16
+        degrees = Math.Abs(degrees)
+        ' And binds tighter than Or, so only the low nibble of degrees \ 16 is merged into the
+        ' direction nibble.
+        command3 = CByte(command3 Or (degrees \ 16) And &HF)
+        degrees = degrees Mod 16
 
 
-        command4 = CByte(((CByte(A) And &HF) * 16) Or X)
+        command4 = CByte(((CByte(degrees) And &HF) * 16) Or sixteenths)
 
 
         ' Each byte goes through ToString and back to Byte by implicit conversion. cmd must
@@ -239,17 +235,17 @@ Public Module diseqc
             Dim command3 As Byte = 0
             Dim command4 As Byte = 0
 
-            Dim X As Integer
-            Dim A As Integer
-            command0 = 224 '0xE0;
+            Dim sixteenths As Integer
+            Dim degrees As Integer
+            command0 = diseqc_framing.DISEQC_FRAMING_MASTER_NOREPLY '0xE0;
             command1 = 49 '0x31;
             command2 = 110 '0x6E;
 
             ' Fix truncates toward zero, so the fraction is measured from the whole degrees.
-            A = Fix(angle)
-            DebugLog.SetDebugLog("Int1: " & A, DebugLog.LogLevel.Info)
-            X = (Math.Round((Math.Abs(angle - A) * 16.0) + 0.9)) And &HF
-            DebugLog.SetDebugLog("Fraction: " & X, DebugLog.LogLevel.Info)
+            degrees = Fix(angle)
+            DebugLog.SetDebugLog("Int1: " & degrees, DebugLog.LogLevel.Info)
+            sixteenths = (Math.Round((Math.Abs(angle - degrees) * 16.0) + 0.9)) And &HF
+            DebugLog.SetDebugLog("Fraction: " & sixteenths, DebugLog.LogLevel.Info)
             ' In this function a west angle uses &HD0 without trick and &H00 with trick, the
             ' reverse of gotox_usals_torbevan.
             If (angle < 0) Then
@@ -264,14 +260,14 @@ Public Module diseqc
                 command3 = &HE0
             End If
 
-            A = Math.Abs(A)
-            DebugLog.SetDebugLog("Int1 abs: " & A, DebugLog.LogLevel.Info)
+            degrees = Math.Abs(degrees)
+            DebugLog.SetDebugLog("Int1 abs: " & degrees, DebugLog.LogLevel.Info)
 
-            ' For 10.25, A is 10 and X is Round(4.9) = 5, so this byte stays &HE0 and command4
-            ' becomes &HA5, giving E0 31 6E E0 A5.
-            command3 = CByte(command3 Or ((A \ 16) And &HF))
-            A = CInt(A Mod 16)
-            command4 = CByte(((CByte(A) And &HF) * 16) Or X)
+            ' For 10.25, degrees is 10 and sixteenths is Round(4.9) = 5, so this byte stays &HE0 and
+            ' command4 becomes &HA5, giving E0 31 6E E0 A5.
+            command3 = CByte(command3 Or ((degrees \ 16) And &HF))
+            degrees = degrees Mod 16
+            command4 = CByte(((CByte(degrees) And &HF) * 16) Or sixteenths)
 
 
             ' cmd is written in place, so the caller must pass an array of at least five bytes.
@@ -310,41 +306,37 @@ Public Module diseqc
         Debug.Print("PositionerAngle:" & PositionerAngle)
         Debug.Print("dVal:" & dVal)
         Debug.Print("angle_rot:" & angle_rot)
-        Dim cacl1 As Double
+        Dim fraction As Double
         Dim degress As Double
-        cacl1 = Math.Abs(angle_rot)
-        cacl1 = modf(cacl1, degress)
-        Debug.Print("cacl1:" & cacl1)
-        Dim diz As Integer
-        diz = Math.Floor(cacl1 * 10)
-        Debug.Print("diz:" & diz)
+        fraction = Math.Abs(angle_rot)
+        fraction = modf(fraction, degress)
+        Debug.Print("fraction:" & fraction)
+        Dim tenths As Integer
+        tenths = Math.Floor(fraction * 10)
+        Debug.Print("tenths:" & tenths)
         Debug.Print("degress:" & degress)
-        Dim tmp As Integer
-        ' PositionerAngle 125 gives 12.5 degrees, degress 12 and diz 5, so tmp = 192 + 8 = 200
-        ' (&HC8). With a positive angle and northern latitude this becomes &HD0C8 and the command
+        Dim motorData As Integer
+        ' PositionerAngle 125 gives 12.5 degrees, degress 12 and tenths 5, so motorData = 192 + 8 =
+        ' 200 (&HC8). With a positive angle and northern latitude this becomes &HD0C8 and the command
         ' E0 31 6E D0 C8. Whole degrees stay clear of the direction nibble only below 256.
-        tmp = ((degress * 16.0) + USALSmap(diz))
+        motorData = ((degress * 16.0) + USALSmap(tenths))
         ' The direction nibble swaps with the hemisphere, and a latitude of exactly 0 takes the
         ' southern branch.
         If angle_rot < 0 Then
             If latt > 0 Then
-                tmp = tmp Or &HE000
+                motorData = motorData Or &HE000
             Else
-            tmp = tmp Or &HD000
+            motorData = motorData Or &HD000
             End If
         Else
             If latt > 0 Then
-                tmp = tmp Or &HD000
+                motorData = motorData Or &HD000
             Else
-            tmp = tmp Or &HE000
+            motorData = motorData Or &HE000
             End If
         End If
-        Dim _cmd As Byte()
-
-        ' The high byte of tmp goes first, then the low byte.
-        _cmd = {&HE0, &H31, &H6E, (tmp And &HFF00) \ &H100, (tmp And &HFF)}
-
-        cmd = _cmd
+        ' The high byte of motorData goes first, then the low byte.
+        cmd = {&HE0, &H31, &H6E, (motorData And &HFF00) \ &H100, (motorData And &HFF)}
 
         Return (True)
     End Function
