@@ -36,23 +36,23 @@ Public Class cls_StringConverts
     ''' 31. Any non-hex character makes the whole result 0, as does an empty string.
     ''' </summary>
     Public Function HexToDec(ByVal HexStr As String) As Double
-        Dim i, r As Double
+        Dim value, weight As Double
         Dim c As String
-        r = 1 : i = 0
+        weight = 1 : value = 0
         For idx = Len(HexStr) To 1 Step -1
             c = Mid(HexStr, idx, 1)
             If c >= "0" And c <= "9" Then
-                i += Val(c) * r
+                value += Val(c) * weight
             ElseIf c >= "A" And c <= "F" Then
-                i += (Asc(c) - Asc("A") + 10) * r
+                value += (Asc(c) - Asc("A") + 10) * weight
             ElseIf c >= "a" And c <= "f" Then
-                i += (Asc(c) - Asc("a") + 10) * r
+                value += (Asc(c) - Asc("a") + 10) * weight
             Else
                 Return 0#
             End If
-            r *= 16
+            weight *= 16
         Next
-        Return i
+        Return value
     End Function
 
     ' convert dec to hex
@@ -91,14 +91,14 @@ Public Class cls_StringConverts
 
     ' convert bin to dec 
     Public Function BinToDec(ByVal BinStr As String) As Double
-        Dim i, r As Double
-        r = 1 : i = 0
+        Dim value, weight As Double
+        weight = 1 : value = 0
         For idx = Len(BinStr) To 1 Step -1
             ' Any character other than "1" counts as 0 but still takes a place, so "1x1" gives 5.
-            If Mid(BinStr, idx, 1) = "1" Then i += r
-            r *= 2
+            If Mid(BinStr, idx, 1) = "1" Then value += weight
+            weight *= 2
         Next
-        Return i
+        Return value
     End Function
 
     ' convert hex to bin
