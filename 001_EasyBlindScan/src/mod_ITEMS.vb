@@ -39,39 +39,39 @@ Public Module mod_ITEMS
     ''' GetSatFeedsList.
     ''' </summary>
     Public Function ConvertToResultPlus(pSearchResult As SEARCH_RESULT) As SEARCH_RESULT_PLUS
-        Dim SR As New SEARCH_RESULT_PLUS
+        Dim result As New SEARCH_RESULT_PLUS
 
-        SR.BER = pSearchResult.BER
-        SR.preBER = pSearchResult.preBER
-        SR.BitRate = pSearchResult.BitRate
-        SR.CodingType = pSearchResult.CodingType
-        SR.CW = pSearchResult.CW
-        SR.FEC = pSearchResult.FEC
-        SR.Frame = pSearchResult.Frame
-        SR.Freq = pSearchResult.Freq
-        SR.Inversion = pSearchResult.Inversion
-        SR.ISSYI = pSearchResult.ISSYI
-        SR.Lock = pSearchResult.Lock
-        SR.MIS = pSearchResult.MIS
-        SR.MIS_Array = pSearchResult.MIS_Array
-        SR.ModType = pSearchResult.ModType
-        SR.NPD = pSearchResult.NPD
-        SR.Pilot = pSearchResult.Pilot
-        SR.Pol = pSearchResult.Pol
-        SR.RFLevel = pSearchResult.RFLevel
-        SR.RollOff = pSearchResult.RollOff
-        SR.SNR = pSearchResult.SNR
-        SR.SR = pSearchResult.SR
-        SR.StdType = pSearchResult.StdType
-        SR.StreamType = pSearchResult.StreamType
+        result.BER = pSearchResult.BER
+        result.preBER = pSearchResult.preBER
+        result.BitRate = pSearchResult.BitRate
+        result.CodingType = pSearchResult.CodingType
+        result.CW = pSearchResult.CW
+        result.FEC = pSearchResult.FEC
+        result.Frame = pSearchResult.Frame
+        result.Freq = pSearchResult.Freq
+        result.Inversion = pSearchResult.Inversion
+        result.ISSYI = pSearchResult.ISSYI
+        result.Lock = pSearchResult.Lock
+        result.MIS = pSearchResult.MIS
+        result.MIS_Array = pSearchResult.MIS_Array
+        result.ModType = pSearchResult.ModType
+        result.NPD = pSearchResult.NPD
+        result.Pilot = pSearchResult.Pilot
+        result.Pol = pSearchResult.Pol
+        result.RFLevel = pSearchResult.RFLevel
+        result.RollOff = pSearchResult.RollOff
+        result.SNR = pSearchResult.SNR
+        result.SR = pSearchResult.SR
+        result.StdType = pSearchResult.StdType
+        result.StreamType = pSearchResult.StreamType
 
-        SR.OrbPos = SD.PROFILE.SATORB
-        SR.SatID = SD.PROFILE.SATID
-        SR.SatName = SD.PROFILE.SATNAME
-        SR.PLS_code = 0
-        SR.PLS_mode = 3
+        result.OrbPos = SD.PROFILE.SATORB
+        result.SatID = SD.PROFILE.SATID
+        result.SatName = SD.PROFILE.SATNAME
+        result.PLS_code = 0
+        result.PLS_mode = 3
 
-        Return SR
+        Return result
     End Function
 
     Public Function AllListViewToSearchResult(lstview As ListView, ByRef Res() As SEARCH_RESULT_PLUS) As Boolean
@@ -626,24 +626,24 @@ Public Module mod_ITEMS
     Public Function RemoveFromBlackList(items() As SEARCH_RESULT_PLUS, lstView As ListView, Optional ByRef cnt As Integer = 0) As Boolean
         Try
             Dim lw As New ListViewItem
-            Dim i, ii As New SEARCH_RESULT_PLUS
+            Dim listRow, toRemove As New SEARCH_RESULT_PLUS
             Dim nRemoved As Integer
             Dim diff As Integer
 
             ' Tags must hold SEARCH_RESULT_PLUS. Rows match on equal polarisation and a frequency
             ' gap at or below Umbral_BlackList.
             For Each lw In lstView.Items
-                i = lw.Tag
+                listRow = lw.Tag
 
-                For Each ii In items
-                    If i.Pol = ii.Pol Then
-                        If i.Freq >= ii.Freq Then
-                            diff = (i.Freq - ii.Freq)
+                For Each toRemove In items
+                    If listRow.Pol = toRemove.Pol Then
+                        If listRow.Freq >= toRemove.Freq Then
+                            diff = (listRow.Freq - toRemove.Freq)
                         Else
-                            diff = (ii.Freq - i.Freq)
+                            diff = (toRemove.Freq - listRow.Freq)
                         End If
 
-                        If CInt(diff) <= SD.FILTERS.Umbral_BlackList Then
+                        If diff <= SD.FILTERS.Umbral_BlackList Then
                             lw.Remove()
                             nRemoved += 1
                             Exit For
