@@ -416,7 +416,7 @@ Module mod_DB_INI
                             Else
                                 ' Values not defined in BLScanMode give Nothing from GetName and
                                 ' show as empty text.
-                                scanmode = [Enum].GetName(GetType(BLScanMode), CType(reader.GetInt64(3), Int64))
+                                scanmode = [Enum].GetName(GetType(BLScanMode), reader.GetInt64(3))
                             End If
                         Else
                             scanmode = "NULL"
@@ -493,7 +493,7 @@ Module mod_DB_INI
                             ElseIf reader.GetInt64(3) = 2 Then
                                 scanmode = "INI File"
                             Else
-                                scanmode = [Enum].GetName(GetType(BLScanMode), CType(reader.GetInt64(3), Int64))
+                                scanmode = [Enum].GetName(GetType(BLScanMode), reader.GetInt64(3))
                             End If
                         Else
                             scanmode = "NULL"

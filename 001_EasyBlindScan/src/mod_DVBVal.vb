@@ -71,11 +71,11 @@ Public Module mod_DVBVal
         End If
 
     End Function
-    Public Function CuentaLetras(ByVal frase As String, ByVal letra As String, Optional sense As Boolean = False) As Integer
-        If sense Then
+    Public Function CuentaLetras(ByVal frase As String, ByVal letra As String, Optional ignoreCase As Boolean = False) As Integer
+        If ignoreCase Then
             ' Counts matches by how much shorter the text gets once letra is removed. A letra of
             ' several characters adds its length for each match, so "abab" with "ab" gives 4. With
-            ' sense set, both strings are lowercased, so matching ignores case.
+            ' ignoreCase set, both strings are lowercased, so matching ignores case.
             Return Len(frase) - Len(Replace(LCase(frase), LCase(letra), ""))
         Else
             Return Len(frase) - Len(Replace(frase, letra, ""))
@@ -117,7 +117,7 @@ Public Module mod_DVBVal
     End Function
     Public Function Pol(Value As Integer) As String
         Select Case Value
-            Case -1
+            Case POLARIZATION.POL_NONE
                 Return "?"
             Case POLARIZATION.POL_H
                 Return "Horizontal"
@@ -182,11 +182,11 @@ Public Module mod_DVBVal
             Case tpFormat.AltDVB, tpFormat.DVBDream, tpFormat.DVBViewer, tpFormat.SmartDVB, tpFormat.Xml
 
                 Select Case value
-                    Case 0
+                    Case STD_TYPE.STD_AUTO
                         Return "Auto"
-                    Case 1
+                    Case STD_TYPE.STD_DVBS
                         Return "DVB-S"
-                    Case 2
+                    Case STD_TYPE.STD_DVBS2
                         Return "S2"
                     Case Else
                         Return value
@@ -222,7 +222,7 @@ Public Module mod_DVBVal
             Case tpFormat.AltDVB, tpFormat.None, tpFormat.DVBViewer, tpFormat.SmartDVB, tpFormat.Xml
 
                 Select Case Value
-                    Case 0
+                    Case MOD_TYPE.MOD_AUTO
                         Return "Auto"
                     Case MOD_TYPE.MOD_QPSK
                         Return "QPSK"
@@ -354,7 +354,7 @@ Public Module mod_DVBVal
     End Enum
     Public Function FEC(Value As UInt32, Optional ByVal NumOnly As Boolean = False) As String
         Select Case Value
-            Case 0
+            Case VITERBIRATE_TYPE.VR_AUTO
                 FEC = "Auto"
             Case VITERBIRATE_TYPE.VR_1_2
                 FEC = "1/2"

@@ -218,7 +218,7 @@ Public Module mod_DVBfunc
         ' Res is written only on success. On failure the caller's value is left as it was.
         If RETVAL Then
             ' On a failed scan Using18V keeps its previous value.
-            SD.SIGNAL.Using18V = (myPol = 0)
+            SD.SIGNAL.Using18V = (myPol = POLARIZATION.POL_H)
             SD.SIGNAL.UpTime.Restart()
             Res = ConvertToResultPlus(BL_res)
             Res.SatName = SD.PROFILE.SATNAME
@@ -262,7 +262,7 @@ Public Module mod_DVBfunc
             If ((diffFreq <= 50 And t.SetPol = SD.MANUALTUNER.CurrentPol) _
                         Or (diffFreq2 <= 50 And t.SetPol = SD.TUNER.Pol)) _
                         And (SD.SIGNAL.Lock Or SD.TUNER.Lock) Then
-                D("SetChannel FREQ_ALREADY_SET - Freq = " & t.SetFreq & ", Pol = " & CInt(t.SetPol) & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowDate)
+                D("SetChannel FREQ_ALREADY_SET - Freq = " & t.SetFreq & ", Pol = " & t.SetPol & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowDate)
                 Return enumTunerResult.FREQ_ALREADY_SET
             End If
         End If
@@ -308,13 +308,13 @@ Public Module mod_DVBfunc
             ' Refreshes SD.TUNER with what the device actually locked to.
             SD.SIGNAL.IsSignalInfo_Supported = GetSignalInfo_Public()
 
-            D("SetChannel OK - Freq = " & t.SetFreq & ", Pol = " & CInt(t.SetPol) & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowDate)
+            D("SetChannel OK - Freq = " & t.SetFreq & ", Pol = " & t.SetPol & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowDate)
 
             TS.Filter.bResetStats = True
 
             SetChannelFunc = enumTunerResult.OK
         Else
-            D("SetChannel Error - Freq = " & t.SetFreq & ", Pol = " & CInt(t.SetPol) & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowError)
+            D("SetChannel Error - Freq = " & t.SetFreq & ", Pol = " & t.SetPol & ", LOF = " & RO.LOF & ", ForceTune = " & ForceTune & ", UseExEx = " & UseExEx, DebugType.ShowError)
             SetChannelFunc = enumTunerResult.TUNER_FAILED
         End If
     End Function
@@ -370,7 +370,7 @@ Public Module mod_DVBfunc
                 ' This path works the other way: it takes a frequency on the K(LOF) scale and
                 ' returns the IF. It tests against K(LNB_MID) only, with no LNB_STK bound.
                 If RO.LOF > K(RO.LNB_MID) Then
-                    val = iIF - CDbl(K(RO.LOF))
+                    val = iIF - K(RO.LOF)
                 Else
                     val = (K(RO.LOF)) - iIF
                 End If
@@ -411,9 +411,9 @@ Public Module mod_DVBfunc
             End If
         ElseIf lofsw = RO.LNB_STK Then
             Select Case Pol
-                Case CInt(POLARIZATION.POL_V)
+                Case POLARIZATION.POL_V
                     Return lof2
-                Case CInt(POLARIZATION.POL_H)
+                Case POLARIZATION.POL_H
                     Return lof1
                 Case Else
                     Return 0
@@ -702,7 +702,7 @@ Public Module mod_DVBfunc
                         SD.TUNER.Freq = FREQ_Calc(SD.TUNER.Freq, True, False)
                         ' The polarization always comes from the last manual tune, never from the
                         ' search result.
-                        SD.TUNER.Pol = CInt(SD.MANUALTUNER.CurrentPol)
+                        SD.TUNER.Pol = SD.MANUALTUNER.CurrentPol
                     End If
                     Return retval
                 Else
