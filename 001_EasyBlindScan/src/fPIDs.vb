@@ -39,10 +39,10 @@ Public Class fPIDs
     ''' Rebuilds the whole pane on every call. Label i of PIDs belongs to value i of Speed, so both
     ''' arrays must stay the same length.
     ''' </summary>
-    Sub SetGraphConfig(ByVal ZGF As ZedGraphControl, ByVal PIDs() As String, ByVal Speed() As Double, ByVal title As String)
+    Sub SetGraphConfig(ByVal zgc As ZedGraphControl, ByVal PIDs() As String, ByVal Speed() As Double, ByVal title As String)
         Try
-            ZGF.GraphPane.CurveList.Clear() 'Clear Graph
-            With ZGF.GraphPane
+            zgc.GraphPane.CurveList.Clear() 'Clear Graph
+            With zgc.GraphPane
                 .Title.Text = title
                 .Title.FontSpec.Size = 10
                 With .XAxis
@@ -72,7 +72,7 @@ Public Class fPIDs
                 .Legend.IsVisible = False
                 .AxisChange()
             End With
-            ZGF.Refresh()
+            zgc.Refresh()
         Catch ex As Exception
             D(Err.Description, DebugType.ShowError, 0)
         End Try
@@ -100,34 +100,33 @@ Public Class fPIDs
             Do While Not work_timer.CancellationPending
                 Threading.Thread.Sleep(100)
 
-                ' Resets all counters for this round. The loop below reads index 8192, so
-                ' RO.FULL_TS_PID must be at least 8192.
+                ' Resets all counters for this round.
                 ReDim TS.MyPIDS_Stats(RO.FULL_TS_PID)
                 ' This is the 3 second sampling window; the division by 3 below must match it.
                 Threading.Thread.Sleep(3000)
                 Dim Speed(0) As Double
                 ReDim PIDs(-1)
-                Dim Y As Integer = 0
-                Dim X As Integer = 0
-                Dim SC As Integer = 0
+                Dim activeCount As Integer = 0
+                Dim pid As Integer = 0
+                Dim scrambledCount As Integer = 0
                 Dim PIDs_Stats() As PID_STATS_STRC = TS.MyPIDS_Stats
-                For X = 0 To 8192
-                    If PIDs_Stats(X).pkts >= 1 Then
-                        ReDim Preserve PIDs(Y)
-                        If PIDs_Stats(X).enc >= 1 Then
+                For pid = 0 To RO.FULL_TS_PID
+                    If PIDs_Stats(pid).pkts >= 1 Then
+                        ReDim Preserve PIDs(activeCount)
+                        If PIDs_Stats(pid).enc >= 1 Then
                             ' A trailing " *" marks a PID with scrambled packets.
-                            PIDs(Y) = X & " *"
-                            SC += 1
+                            PIDs(activeCount) = pid & " *"
+                            scrambledCount += 1
                         Else
-                            PIDs(Y) = X
+                            PIDs(activeCount) = pid
                         End If
-                        ReDim Preserve Speed(Y)
+                        ReDim Preserve Speed(activeCount)
                         ' For example, 1500 packets in 3 seconds gives 500 pkt/s.
-                        Speed(Y) = (PIDs_Stats(X).pkts / 3) '/3 => segundos
-                        Y += 1
+                        Speed(activeCount) = (PIDs_Stats(pid).pkts / 3) '/3 => segundos
+                        activeCount += 1
                     End If
                 Next
-                Dim Title As String = "Stats (" & PIDs.Count & " Active PIDs / " & SC & " scrambled)"
+                Dim Title As String = "Stats (" & PIDs.Count & " Active PIDs / " & scrambledCount & " scrambled)"
                 ' A close during the sampling window has cancelled the worker and disposed the chart.
                 If Not work_timer.CancellationPending Then Me.Invoke(Sub() SetGraphConfig(graphRF, PIDs, Speed, Title))
             Loop
@@ -167,30 +166,30 @@ Public Class fPIDs
     End Sub
 
     Private Function graphRF_PointValueEvent(sender As ZedGraphControl, pane As GraphPane, curve As CurveItem, iPt As Integer) As String Handles graphRF.PointValueEvent
-        ' KBPS holds the bar value, which is packets per second, so the unit thresholds below are
-        ' in pkt/s.
-        Dim KBPS As Double = curve(iPt).Y
+        ' pktsPerSec holds the bar value, which is packets per second, so the unit thresholds below
+        ' are in pkt/s.
+        Dim pktsPerSec As Double = curve(iPt).Y
         Dim Result As String
-        Dim BPS As Double
-        Dim Unity As String
+        Dim rate As Double
+        Dim unit As String
 
 
-        If KBPS <= 10 Then
-            Unity = "bps"
+        If pktsPerSec <= 10 Then
+            unit = "bps"
             ' Each packet is 188 bytes, or 1504 bits. For example, 500 pkt/s gives 752000 bps,
             ' which is 734.375 Kbps.
-            BPS = Math.Round(curve(iPt).Y * 188 * 8, 3)
-        ElseIf KBPS <= 500 Then
-            Unity = "Kbps"
-            BPS = Math.Round(((((curve(iPt).Y * 188) * 8) / 1024)), 3)
+            rate = Math.Round(curve(iPt).Y * 188 * 8, 3)
+        ElseIf pktsPerSec <= 500 Then
+            unit = "Kbps"
+            rate = Math.Round(((((curve(iPt).Y * 188) * 8) / 1024)), 3)
         Else
-            Unity = "Mbps"
-            BPS = Math.Round((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
+            unit = "Mbps"
+            rate = Math.Round((((((curve(iPt).Y * 188) * 8) / 1024) / 1024)), 3) ' En mayusculas son las que se desplayan en h6880. Son Mbit/s
         End If
         ' Reads the labels the chart was drawn with, which the worker does not change; the single
         ' zero bar of a round without PIDs has none.
         If UBound(pane.XAxis.Scale.TextLabels) >= curve(iPt).X - 1 Then
-            Result = "PID: " & pane.XAxis.Scale.TextLabels(curve(iPt).X - 1) & ", Speed: ~ " & BPS & " " & Unity
+            Result = "PID: " & pane.XAxis.Scale.TextLabels(curve(iPt).X - 1) & ", Speed: ~ " & rate & " " & unit
         Else
             Result = String.Empty
         End If
