@@ -133,15 +133,15 @@ Partial Public Class fAnalyzer
         Dim iq As IQStruc = New IQStruc()
         IQScan(0, iq, 100)
 
-        UpdIQ_2(IQGraph, 0, -100)
-        UpdIQ_2(IQGraph, 0, 100)
-        UpdIQ_2(IQGraph, 100, 0)
-        UpdIQ_2(IQGraph, -100, 0)
+        AddIQPoint(IQGraph, 0, -100)
+        AddIQPoint(IQGraph, 0, 100)
+        AddIQPoint(IQGraph, 100, 0)
+        AddIQPoint(IQGraph, -100, 0)
 
-        UpdIQ_2(IQGraph, 75, -75)
-        UpdIQ_2(IQGraph, -75, -75)
-        UpdIQ_2(IQGraph, -75, 75)
-        UpdIQ_2(IQGraph, 75, 75)
+        AddIQPoint(IQGraph, 75, -75)
+        AddIQPoint(IQGraph, -75, -75)
+        AddIQPoint(IQGraph, -75, 75)
+        AddIQPoint(IQGraph, 75, 75)
 
         IQGraph.AxisChange()
         IQGraph.Refresh()

@@ -48,7 +48,7 @@ Partial Public Class fAnalyzer
     ''' <summary>
     ''' Boolean fields start as False.
     ''' </summary>
-    Private CreateGraph As Boolean
+    Private SignalGraphCreated As Boolean
 
     Private Existe1 As Boolean
 
@@ -350,7 +350,7 @@ Partial Public Class fAnalyzer
         lblTSInfo.Text = "SYNC: " & TS.Filter.SYNC_Counter & ", TEI: " & TS.Filter.TEI_Counter & ", CC: " & TS.Filter.CC_Counter
         If s.Lock And s.SNR > my_snr_chk.max_snr Then my_snr_chk.max_snr = s.SNR
         If my_snr_chk.max_snr > -50 Then lblSignalInfo.Text = "Max SNR: " & SNR(my_snr_chk.max_snr, True)
-        If CreateGraph Then
+        If SignalGraphCreated Then
             Dim x As Double = GetTimestampUtc() - StartTimeStamp
             myPane.CurveList(0).AddPoint(x, s.SNR)
             myPane.CurveList(1).AddPoint(x, s.Level)
@@ -364,7 +364,7 @@ Partial Public Class fAnalyzer
     End Sub
 
     Private Sub tabSignalMon_Enter(sender As Object, e As EventArgs) Handles tabSignalMon.Enter
-        If CreateGraph Or Not ShowSignalMonitor Then Exit Sub
+        If SignalGraphCreated Or Not ShowSignalMonitor Then Exit Sub
         myPane = SignalMonGraph.GraphPane
         myPane.Title.Text = "Signal Monitor"
         myPane.XAxis.Title.Text = "Time (s)"
@@ -372,7 +372,7 @@ Partial Public Class fAnalyzer
         myPane.AddCurve("SNR", New PointPairList, Color.Blue, SymbolType.None)
         myPane.AddCurve("Level", New PointPairList, Color.Green, SymbolType.None)
         StartTimeStamp = GetTimestampUtc()
-        CreateGraph = True
+        SignalGraphCreated = True
     End Sub
 
     Private Function SignalMonGraph_PointValueEvent(sender As ZedGraphControl, pane As GraphPane, curve As CurveItem, iPt As Integer) As String Handles SignalMonGraph.PointValueEvent
@@ -396,7 +396,7 @@ Partial Public Class fAnalyzer
         IQGraph.Invalidate()
     End Sub
 
-    Sub UpdIQ_2(graph As ZedGraphControl, I As Integer, Q As Integer)
+    Sub AddIQPoint(graph As ZedGraphControl, I As Integer, Q As Integer)
         graph.GraphPane.CurveList(0).AddPoint(I, Q)
     End Sub
 
@@ -411,7 +411,7 @@ Partial Public Class fAnalyzer
             Exit Sub
         End If
         For i As Integer = 0 To iq.IQArray.Length - 2 Step 2
-            UpdIQ_2(IQGraph, iq.IQArray(i) - 128, iq.IQArray(i + 1) - 128)
+            AddIQPoint(IQGraph, iq.IQArray(i) - 128, iq.IQArray(i + 1) - 128)
         Next
         IQGraph.AxisChange()
         IQGraph.Refresh()
