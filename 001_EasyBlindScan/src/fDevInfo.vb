@@ -37,22 +37,22 @@ Public Class fDevInfo
             lbl_devname.Text = SD.DEVICE.name + " (ID: " + CStr(SD.DEVICE.index) + ", TYPE: " + CStr(SD.DEVICE.type) + ")"
             ' Each row passes the masked capability bits, so any nonzero result shows as
             ' supported.
-            AddNewVersionItem("BLScan (Full control blind scan engine)", mod_DLL.GetCaps() And &H200)
-            AddNewVersionItem("BLScan2 (Limited blind scan control engine)", mod_DLL.GetCaps() And &H20000)
-            AddNewVersionItem("RFScan (RFScan for DVB-S/2 devices)", mod_DLL.GetCaps() And &H100)
-            AddNewVersionItem("RFScan2 (RFScan for DVB-T/2 devices)", mod_DLL.GetCaps() And &H10000)
-            AddNewVersionItem("IQScan (IQScan - In-phase / quadrature scan)", mod_DLL.GetCaps() And &H400)
-            AddNewVersionItem("SigInfo (Signal info for DVB-S/2)", mod_DLL.GetCaps() And &H2000)
-            AddNewVersionItem("SigInfo2 (Signal info for DVB-T/2)", mod_DLL.GetCaps() And &H4000)
-            AddNewVersionItem("MISSEL (Multiple Input Stream selection)", mod_DLL.GetCaps() And &H800)
-            AddNewVersionItem("SignalEx (BER & SNR)", mod_DLL.GetCaps() And &H8)
-            AddNewVersionItem("RC (Remote control support)", mod_DLL.GetCaps() And &H2)
-            AddNewVersionItem("GetMac (Get MAC address)", mod_DLL.GetCaps() And &H4)
-            AddNewVersionItem("EEPROM (EEPROM)", mod_DLL.GetCaps() And &H1000)
-            AddNewVersionItem("BITFLT (BitFlt)", mod_DLL.GetCaps() And &H1)
-            AddNewVersionItem("DiSEqC 1.0 (classic diseqc)", mod_DLL.GetCaps() And &H20)
-            AddNewVersionItem("DiSEqC 1.x (Positioner, DiSEqC 1.1, ..)", mod_DLL.GetCaps() And &H40)
-            AddNewVersionItem("DiSEqC 2.x (bi-direccional positioner, DiSEqC 2.1, ..)", mod_DLL.GetCaps() And &H80)
+            AddCapabilityItem("BLScan (Full control blind scan engine)", mod_DLL.GetCaps() And &H200)
+            AddCapabilityItem("BLScan2 (Limited blind scan control engine)", mod_DLL.GetCaps() And &H20000)
+            AddCapabilityItem("RFScan (RFScan for DVB-S/2 devices)", mod_DLL.GetCaps() And &H100)
+            AddCapabilityItem("RFScan2 (RFScan for DVB-T/2 devices)", mod_DLL.GetCaps() And &H10000)
+            AddCapabilityItem("IQScan (IQScan - In-phase / quadrature scan)", mod_DLL.GetCaps() And &H400)
+            AddCapabilityItem("SigInfo (Signal info for DVB-S/2)", mod_DLL.GetCaps() And &H2000)
+            AddCapabilityItem("SigInfo2 (Signal info for DVB-T/2)", mod_DLL.GetCaps() And &H4000)
+            AddCapabilityItem("MISSEL (Multiple Input Stream selection)", mod_DLL.GetCaps() And &H800)
+            AddCapabilityItem("SignalEx (BER & SNR)", mod_DLL.GetCaps() And &H8)
+            AddCapabilityItem("RC (Remote control support)", mod_DLL.GetCaps() And &H2)
+            AddCapabilityItem("GetMac (Get MAC address)", mod_DLL.GetCaps() And &H4)
+            AddCapabilityItem("EEPROM (EEPROM)", mod_DLL.GetCaps() And &H1000)
+            AddCapabilityItem("BITFLT (BitFlt)", mod_DLL.GetCaps() And &H1)
+            AddCapabilityItem("DiSEqC 1.0 (classic diseqc)", mod_DLL.GetCaps() And &H20)
+            AddCapabilityItem("DiSEqC 1.x (Positioner, DiSEqC 1.1, ..)", mod_DLL.GetCaps() And &H40)
+            AddCapabilityItem("DiSEqC 2.x (bi-direccional positioner, DiSEqC 2.1, ..)", mod_DLL.GetCaps() And &H80)
             Dim macTxt As String = String.Empty
             ' The MAC is only queried when capability bit &H4 is set.
             If (mod_DLL.GetCaps() And &H4) <> 0 Then
@@ -65,16 +65,16 @@ Public Class fDevInfo
                     macTxt = "00-00-00-00-00-00"
                 End If
 
-                AddNewVersionItem("MAC address: " & macTxt.ToUpper(), 1)
+                AddCapabilityItem("MAC address: " & macTxt.ToUpper(), 1)
             Else
                 ' Without the capability the row is red and shows no address.
-                AddNewVersionItem("MAC address: " & macTxt, 0)
+                AddCapabilityItem("MAC address: " & macTxt, 0)
             End If
-            AddNewVersionItem("PLSSEL (PL Scrambling)", mod_DLL.GetCaps() And &H40000)
-            AddNewVersionItem("BBFrame (base-band frames)", mod_DLL.GetCaps() And &H100000)
-            AddNewVersionItem("ModSel (Modulation/Coding selection)", mod_DLL.GetCaps() And &H200000)
-            AddNewVersionItem("ModInv (Frame modcodes detect. for DVB-S2 transponders)", mod_DLL.GetCaps() And &H400000)
-            AddNewVersionItem("FFTScan (Alternative RF scan method)", mod_DLL.GetCaps() And &H2000000)
+            AddCapabilityItem("PLSSEL (PL Scrambling)", mod_DLL.GetCaps() And &H40000)
+            AddCapabilityItem("BBFrame (base-band frames)", mod_DLL.GetCaps() And &H100000)
+            AddCapabilityItem("ModSel (Modulation/Coding selection)", mod_DLL.GetCaps() And &H200000)
+            AddCapabilityItem("ModInv (Frame modcodes detect. for DVB-S2 transponders)", mod_DLL.GetCaps() And &H400000)
+            AddCapabilityItem("FFTScan (Alternative RF scan method)", mod_DLL.GetCaps() And &H2000000)
 
             Dim out As String = String.Empty
             If GetDevInfoFromLog(out) Then
@@ -101,7 +101,7 @@ Public Class fDevInfo
     ''' <summary>
     ''' Maps the masked bits to an ImageList index: 0 is the red circle and 1 is the green circle.
     ''' </summary>
-    Sub AddNewVersionItem(ByVal caps As String, ByVal supported As Long)
+    Sub AddCapabilityItem(ByVal caps As String, ByVal supported As Long)
         If supported > 0 Then
             supported = 1
         Else
@@ -157,8 +157,8 @@ Public Class fDevInfo
             Else
                 Return (False)
             End If
-        Catch exThreadEx As System.Exception
-            Console.WriteLine(exThreadEx.Message)
+        Catch ex As System.Exception
+            Console.WriteLine(ex.Message)
             Return (False)
         End Try
     End Function
@@ -199,8 +199,8 @@ Public Class fDevInfo
             Else
                 Return (False)
             End If
-        Catch exThreadEx As System.Exception
-            Console.WriteLine(exThreadEx.Message)
+        Catch ex As System.Exception
+            Console.WriteLine(ex.Message)
             Return (False)
         End Try
     End Function
