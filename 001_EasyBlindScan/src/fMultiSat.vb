@@ -16,7 +16,7 @@ Public Class fMultiSat
         End If
     End Sub
 
-    Private Sub fDiseqcConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub fMultiSat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         mod_funcs.LoadFormPosition("MultiSat", Me, fMain)
         LoadSettings()
     End Sub
@@ -199,16 +199,15 @@ Public Class fMultiSat
     Private Sub lstProfiles_DragDrop(sender As Object, e As DragEventArgs) Handles lstProfiles.DragDrop
         Try
             Dim lv As ListView = CType(sender, ListView)
-            ' These hold the X and Y client coordinates of the drop point, not indices.
-            Dim dragIndex As Integer = lv.PointToClient(New Point(e.X, e.Y)).X
-            Dim dropIndex As Integer = lv.PointToClient(New Point(e.X, e.Y)).Y
+            Dim dropX As Integer = lv.PointToClient(New Point(e.X, e.Y)).X
+            Dim dropY As Integer = lv.PointToClient(New Point(e.X, e.Y)).Y
 
             If e.Data.GetDataPresent("System.Windows.Forms.ListViewItem", False) Then
                 Dim dragItem As ListViewItem
                 dragItem = CType(e.Data.GetData("System.Windows.Forms.ListViewItem"), ListViewItem)
 
                 Dim item As ListViewItem
-                item = CType(sender, ListView).GetItemAt(dragIndex, dropIndex) 'returns the item at the mouse point.
+                item = lv.GetItemAt(dropX, dropY) 'returns the item at the mouse point.
 
                 ' The dragged row itself, with all its cells, moves before the target row. A drop on
                 ' empty space leaves item as Nothing and ends in the catch.
