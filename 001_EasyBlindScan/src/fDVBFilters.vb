@@ -35,7 +35,7 @@ Public Class fDVBFilters
 
                 ' The index must be set before ReloadFilters, since GetFilters takes it as the
                 ' show mode.
-                cShowFilters.SelectedIndex = 0
+                cShowFilters.SelectedIndex = cls_PIDFiltering.enum_FilterSelection.ACTIVE
                 lstObjFilters.Sort(OlvColumn1, SortOrder.Ascending)
 
                 ReloadFilters()
@@ -63,9 +63,8 @@ Public Class fDVBFilters
             D("ReloadFilters (objlistview!", CType(7, DebugType), 0)
 
             Dim MaxBitRate As Double = 0.0
-            Dim ioBuzy As Boolean = False
-            Dim list_PIDS As List(Of cls_PIDFiltering.PID_Manager) = New List(Of cls_PIDFiltering.PID_Manager)
-            list_PIDS = TS.Filter.GetFilters(cShowFilters.SelectedIndex, ioBuzy)
+            Dim isFilterOn As Boolean = False
+            Dim list_PIDS As List(Of cls_PIDFiltering.PID_Manager) = TS.Filter.GetFilters(cShowFilters.SelectedIndex, isFilterOn)
 
             ' A list of 1500 or more PIDs is not shown at all; the empty-list message explains why
             ' instead.
@@ -82,17 +81,17 @@ Public Class fDVBFilters
                 OlvBar.Renderer = New BarRenderer(0, MaxBitRate)
                 OlvColumnBitRate.Text = "BitRate (max: " & FormatToSpeed(MaxBitRate) & ")"
 
-                Dim mid As Integer = 0
-                ' mid is the size gap between the shown list and the new PID list. A gap of 2 or
-                ' more forces a full SetObjects; a smaller gap only refreshes rows in place. For
+                Dim countGap As Integer = 0
+                ' countGap is the size gap between the shown list and the new PID list. A gap of 2
+                ' or more forces a full SetObjects; a smaller gap only refreshes rows in place. For
                 ' example, 10 rows against 12 PIDs rebuilds, and 10 against 11 updates.
                 If lstObjFilters.Items.Count > list_PIDS.Count Then
-                    mid = lstObjFilters.Items.Count - list_PIDS.Count
+                    countGap = lstObjFilters.Items.Count - list_PIDS.Count
                 Else
-                    mid = list_PIDS.Count - lstObjFilters.Items.Count
+                    countGap = list_PIDS.Count - lstObjFilters.Items.Count
                 End If
 
-                If mid >= 2 Then
+                If countGap >= 2 Then
                     first_time = True
                 End If
 
