@@ -222,12 +222,11 @@ Partial Public Class fOptions
     Private Sub rInternetConnection_CheckedChanged(sender As Object, e As EventArgs) Handles rInternetConnection.CheckedChanged
         If rInternetConnection.Checked = True Then
             'get external ip
-            Dim resp_stato, resp_content As String
+            Dim resp_stato As String
             ' resp_stato is a String, so the 0 here and the comparison with 200 below rely on
             ' implicit conversion.
             resp_stato = 0
-            resp_content = httpFunc(SD.URLS.link_getip, Nothing, Nothing, "", My.Application.Info.Version.ToString, resp_stato, "")
-            Dim ipdata As String = resp_content
+            Dim ipdata As String = httpFunc(SD.URLS.link_getip, Nothing, Nothing, "", My.Application.Info.Version.ToString, resp_stato, "")
 
             'generate connection info
             cNetInterfaces.Items.Clear()
@@ -303,8 +302,8 @@ Partial Public Class fOptions
     End Sub
 
     Private Sub cBSMode_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cBSMode.SelectedIndexChanged
-        If cBSMode.SelectedIndex = 1 Then
-            ' Mode 1 turns OTFS off and locks it. Clearing from code raises CheckedChanged, which
+        If cBSMode.SelectedIndex = BLScanMode.BLScan2 Then
+            ' BLScan2 turns OTFS off and locks it. Clearing from code raises CheckedChanged, which
             ' hides its settings, but not Click, so no pro message appears.
             chkOTFS.Checked = False
             chkOTFS.Enabled = False
@@ -592,10 +591,10 @@ Partial Public Class fOptions
     End Sub
 
     Private Sub cTabModeSA_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cTabModeSA.SelectedIndexChanged
-        If cTabModeSA.SelectedIndex = 1 And chkEnableTSAnalyzer.Checked = False Then
+        If cTabModeSA.SelectedIndex = enum_SA_TabFocus.TSA And chkEnableTSAnalyzer.Checked = False Then
             MessageBox.Show("TS Analyzer is turned off. Please check it before do this!", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ' Setting index 0 re-enters this handler, which then passes without a message.
-            cTabModeSA.SelectedIndex = 0
+            ' Setting Classic re-enters this handler, which then passes without a message.
+            cTabModeSA.SelectedIndex = enum_SA_TabFocus.Classic
         End If
     End Sub
 

@@ -45,9 +45,8 @@ Partial Public Class fOptions
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim M = MessageBox.Show(Me, "Current data folder is: " & vbNewLine & vbNewLine & SD.PATH.WorkDir & vbNewLine & vbNewLine & "Click in OK to open the folder.", "Data folder", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' The folder is opened only if it still exists.
-        If M = Windows.Forms.DialogResult.OK Then If IO.Directory.Exists(SD.PATH.WorkDir) Then Process.Start(SD.PATH.WorkDir)
+        If MessageBox.Show(Me, "Current data folder is: " & vbNewLine & vbNewLine & SD.PATH.WorkDir & vbNewLine & vbNewLine & "Click in OK to open the folder.", "Data folder", MessageBoxButtons.OK, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then If IO.Directory.Exists(SD.PATH.WorkDir) Then Process.Start(SD.PATH.WorkDir)
     End Sub
 
 
@@ -65,13 +64,13 @@ Partial Public Class fOptions
         ' A valid path the user already set is kept. Otherwise the 32-bit install is tried first,
         ' then the 64-bit one.
         If Not IO.File.Exists(txtPlayerPath.Text) Then
-            Dim x As String
-            x = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\DAUM\PotPlayer\PotPlayerMini.exe"
+            Dim playerPath As String
+            playerPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\DAUM\PotPlayer\PotPlayerMini.exe"
             ' A 32-bit process on 64-bit Windows gets the "Program Files (x86)" folder here, so
             ' removing " (x86)" points at the 64-bit install.
-            If Not IO.File.Exists(x) Then x = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).Replace(" (x86)", "") & "\DAUM\PotPlayer\PotPlayerMini64.exe"
+            If Not IO.File.Exists(playerPath) Then playerPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).Replace(" (x86)", "") & "\DAUM\PotPlayer\PotPlayerMini64.exe"
             ' If neither file exists, the path is left unchanged.
-            If IO.File.Exists(x) Then txtPlayerPath.Text = x
+            If IO.File.Exists(playerPath) Then txtPlayerPath.Text = playerPath
         End If
     End Sub
 
@@ -84,10 +83,10 @@ Partial Public Class fOptions
         nNetBufferSize.Value = 192512
 
         If Not IO.File.Exists(txtPlayerPath.Text) Then
-            Dim x As String
-            x = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\MPC-BE\mpc-be.exe"
-            If Not IO.File.Exists(x) Then x = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).Replace(" (x86)", "") & "\MPC-BE x64\mpc-be64.exe"
-            If IO.File.Exists(x) Then txtPlayerPath.Text = x
+            Dim playerPath As String
+            playerPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\MPC-BE\mpc-be.exe"
+            If Not IO.File.Exists(playerPath) Then playerPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).Replace(" (x86)", "") & "\MPC-BE x64\mpc-be64.exe"
+            If IO.File.Exists(playerPath) Then txtPlayerPath.Text = playerPath
         End If
     End Sub
 
