@@ -5,17 +5,15 @@ Imports Logging
 
 Public Module diseqc
 
-    Private Const double_pi = 3.14159265358979323846
-
     Public DiseqcMode As Integer = 0
 #Region "UC Diseqc bin"
 
     Function grad2rad(ByVal grad As Double) As Double
-        Return ((grad / 180.0) * double_pi)
+        Return ((grad / 180.0) * Math.PI)
     End Function
 
     Function rad2grad(ByVal rad As Double) As Double
-        Return ((rad / double_pi) * 180.0)
+        Return ((rad / Math.PI) * 180.0)
     End Function
 
     ''' <summary>
