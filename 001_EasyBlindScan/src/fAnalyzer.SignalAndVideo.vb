@@ -38,13 +38,13 @@ Partial Public Class fAnalyzer
 
     Private Delegate Sub LoadTSTreeDelegate(filename As String)
     ''' <summary>
-    ''' Applies the PLS mode and code to the tuner. Only indexes 0 to 2 in a Pro build with bit
-    ''' &amp;H40000 set in GetCaps() reach PLSSel; anything else falls to the branch that may send
+    ''' Applies the PLS mode and code to the tuner. Only indexes 0 to 2 in a Pro build with
+    ''' CAPS_PLSSEL set in GetCaps() reach PLSSel; anything else falls to the branch that may send
     ''' PLSSel(0, 1).
     ''' </summary>
     Private Sub btnDT_SetPLS_Click(sender As Object, e As EventArgs) Handles btnDT_SetPLS.Click
         If cDT_PLSMode.SelectedIndex <= 2 And IsPro Then
-            If (GetCaps() And &H40000) <> 0 Then
+            If (GetCaps() And CAPS.CAPS_PLSSEL) <> 0 Then
                 If cDT_PLSMode.SelectedIndex = -1 Then
                     cDT_PLSMode.SelectedIndex = 2
                 End If
